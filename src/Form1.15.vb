@@ -117,9 +117,9 @@ Partial Public Class Form1
             DBCon.Close()
 
             Dim dia2 As Date = Format(Now.Date, "dd/MM/yyyy")
-            ' dia is 1 to 7 as returned by Weekday, and each value picks its own five schedule
+            ' dia is 1 to 7 from Monday (1) to Sunday (7), and each value picks its own five schedule
             ' columns. If several schedule rows match, the last one read wins.
-            dia = Weekday(dia2)
+            dia = Weekday(dia2, FirstDayOfWeek.Monday)
 
             ' se conecta a la base de datos
             If DBCon IsNot Nothing Then

@@ -1014,7 +1014,7 @@ Bd:
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
 
-                        SQL6 = "INSERT INTO DCPR2.empresa(empresa,nif,direccion,telefono,file_name,file) values( '0','0','0','0','','' )"
+                        SQL6 = "INSERT INTO `" & bd_esc & "`.`empresa`(empresa,nif,direccion,telefono,file_name,file) values( '0','0','0','0','','' )"
                         cmd6 = New MySql.Data.MySqlClient.MySqlCommand
                         cmd6.CommandText = SQL6
                         cmd6.CommandType = CommandType.Text

@@ -9,7 +9,7 @@ Imports System.Management
 Partial Public Class configuracion
     Inherits System.Windows.Forms.Form
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
 
 
         ' The option is kept twice: as "1" or "0" in My.Settings and encrypted in iden.dp.
@@ -52,20 +52,20 @@ Partial Public Class configuracion
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Hide()
         Form1.Show()
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         Form1.GroupBox3.Visible = True
 
 
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         MsgBox(start_Up(True))
 
     End Sub
@@ -123,17 +123,17 @@ Partial Public Class configuracion
 
     End Function
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
 
         MsgBox(start_Up(False))
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         fbd.ShowDialog()
         ruta_bd_h.Text = fbd.SelectedPath
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         My.Settings.ruta_bd_h = ruta_bd_h.Text
         My.Settings.Save()
@@ -187,12 +187,12 @@ Partial Public Class configuracion
         End Try
     End Sub
 
-    Private Sub Label14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label14.Click
         Me.Hide()
         Form1.Show()
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked = True Then
             My.Settings.mostrar_bienv = "1"
 
@@ -202,7 +202,7 @@ Partial Public Class configuracion
         My.Settings.Save()
     End Sub
 
-    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             My.Settings.temp = "1"
 
@@ -216,14 +216,14 @@ Partial Public Class configuracion
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         My.Settings.tiempo_bienv = tiempo.Text
         My.Settings.Save()
 
     End Sub
 
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 
         ' Form1.idioma is set before the file is written, and write errors are swallowed, so the
         ' chosen language is still applied for this session even if it is not persisted. If no
@@ -379,7 +379,7 @@ Partial Public Class configuracion
 
     End Sub
 
-    Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         ' ciudad is not among the required fields and may be saved empty.
         If nempresa.Text = "" Or nif.Text = "" Or email.Text = "" Or direccion.Text = "" Or telefono.Text = "" Then
             MsgBox("Por favor rellene todos los datos")
@@ -398,7 +398,7 @@ Partial Public Class configuracion
     End Sub
 
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         ' Both prices go to the shared configuration store under entries 5 and 6, not to
         ' My.Settings.
         Form1.UPDATE_CONFIGURACION(phn.Text, 5)
@@ -407,7 +407,7 @@ Partial Public Class configuracion
 
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
 
         Form1.gestion_de_error("Error Traduccion VELTEVIK Retail 2 en ventana " & VENT_ERR_T.Text & " la palabra incorrecta es " & PAL_ERR_T.Text & " la correcta seria " & TRAD_cOR_ERR_T.Text)
         ' The same report goes both to the error log and by email.
@@ -418,7 +418,7 @@ Partial Public Class configuracion
 
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             My.Settings.noenviarnada = "1"
 

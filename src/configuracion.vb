@@ -72,7 +72,7 @@ Partial Public Class configuracion
     ''' Stores the fingerprint-reader option in two places, the user setting and an encrypted file,
     ''' then mirrors it on the main window. "1" means checked and "0" means unchecked.
     ''' </summary>
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             My.Settings.Hamster2 = "1"
         Else

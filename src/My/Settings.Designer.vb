@@ -737,6 +737,30 @@ Namespace My
                 Me("arrancar_minimizado") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost")>  _
+        Public Property servidor_correo() As String
+            Get
+                Return CType(Me("servidor_correo"),String)
+            End Get
+            Set
+                Me("servidor_correo") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+        Public Property puerto_correo() As String
+            Get
+                Return CType(Me("puerto_correo"),String)
+            End Get
+            Set
+                Me("puerto_correo") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

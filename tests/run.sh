@@ -1,0 +1,17 @@
+#!/usr/bin/env bash
+# The project's one test command: installs what is missing, starts MariaDB, builds and runs the tests.
+set -euo pipefail
+root=$(cd "$(dirname "$0")/.." && pwd)
+export DEBIAN_FRONTEND=noninteractive LANG=es_ES.UTF-8
+if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v mysqld_safe >/dev/null; then
+  apt-get update -q && apt-get install -y -q mono-complete xvfb xauth mariadb-server
+fi
+bash "$root/tests/mariadb.sh"
+out="$root/tests/RalroTor.Tests/bin/Debug/net48"
+dotnet build "$root/tests/RalroTor.Tests/RalroTor.Tests.vbproj" >/dev/null || dotnet build "$root/tests/RalroTor.Tests/RalroTor.Tests.vbproj"
+# The runner goes beside the tests, so that StartupPath & "\Resources\x" (a plain file name under Mono,
+# in the folder above) finds the program's Resources.
+cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$out/"
+for f in "$root"/src/Resources/*; do cp "$f" "$out/../net48\\Resources\\$(basename "$f")"; done
+cd "$out"
+xvfb-run -a mono xunit.console.exe RalroTor.Tests.dll -noappdomain -parallel none
