@@ -1452,6 +1452,8 @@ salir:
         If configuracion.email.Text = "" Or configuracion.email.Text = "0" Then
             configuracion.Location = New Point(Location.X + 209, Location.Y + 25)
             configuracion.ShowDialog()
+            ' Under Mono a form that its closing shows (Form1.Show) during this modal loop stays disabled.
+            Enabled = True
         End If
 
         revisar_Actualizacion()
