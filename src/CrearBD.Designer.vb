@@ -29,12 +29,18 @@ Partial Class CrearBD
         Me.usu_ftp = New System.Windows.Forms.TextBox
         Me.pass_ftp = New System.Windows.Forms.TextBox
         Me.Button1 = New System.Windows.Forms.Button
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Label7 = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(22, 24)
+        Me.Label1.Location = New System.Drawing.Point(12, 23)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(46, 13)
         Me.Label1.TabIndex = 0
@@ -42,23 +48,23 @@ Partial Class CrearBD
         '
         'serv
         '
-        Me.serv.Location = New System.Drawing.Point(25, 40)
+        Me.serv.Location = New System.Drawing.Point(120, 20)
         Me.serv.Name = "serv"
-        Me.serv.Size = New System.Drawing.Size(235, 20)
+        Me.serv.Size = New System.Drawing.Size(150, 20)
         Me.serv.TabIndex = 1
         '
         'pass
         '
-        Me.pass.Location = New System.Drawing.Point(25, 70)
+        Me.pass.Location = New System.Drawing.Point(120, 50)
         Me.pass.Name = "pass"
         Me.pass.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.pass.Size = New System.Drawing.Size(235, 20)
+        Me.pass.Size = New System.Drawing.Size(150, 20)
         Me.pass.TabIndex = 2
         '
         'CheckBox2
         '
         Me.CheckBox2.AutoSize = True
-        Me.CheckBox2.Location = New System.Drawing.Point(25, 100)
+        Me.CheckBox2.Location = New System.Drawing.Point(120, 80)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.Size = New System.Drawing.Size(87, 17)
         Me.CheckBox2.TabIndex = 3
@@ -67,54 +73,102 @@ Partial Class CrearBD
         '
         'usu
         '
-        Me.usu.Location = New System.Drawing.Point(25, 125)
+        Me.usu.Location = New System.Drawing.Point(120, 105)
         Me.usu.Name = "usu"
-        Me.usu.Size = New System.Drawing.Size(235, 20)
+        Me.usu.Size = New System.Drawing.Size(150, 20)
         Me.usu.TabIndex = 4
         '
         'bd
         '
-        Me.bd.Location = New System.Drawing.Point(25, 155)
+        Me.bd.Location = New System.Drawing.Point(120, 135)
         Me.bd.Name = "bd"
-        Me.bd.Size = New System.Drawing.Size(235, 20)
+        Me.bd.Size = New System.Drawing.Size(150, 20)
         Me.bd.TabIndex = 5
         '
         'rut_ftp
         '
-        Me.rut_ftp.Location = New System.Drawing.Point(25, 185)
+        Me.rut_ftp.Location = New System.Drawing.Point(120, 165)
         Me.rut_ftp.Name = "rut_ftp"
-        Me.rut_ftp.Size = New System.Drawing.Size(235, 20)
+        Me.rut_ftp.Size = New System.Drawing.Size(150, 20)
         Me.rut_ftp.TabIndex = 6
         '
         'usu_ftp
         '
-        Me.usu_ftp.Location = New System.Drawing.Point(25, 215)
+        Me.usu_ftp.Location = New System.Drawing.Point(120, 195)
         Me.usu_ftp.Name = "usu_ftp"
-        Me.usu_ftp.Size = New System.Drawing.Size(235, 20)
+        Me.usu_ftp.Size = New System.Drawing.Size(150, 20)
         Me.usu_ftp.TabIndex = 7
         '
         'pass_ftp
         '
-        Me.pass_ftp.Location = New System.Drawing.Point(25, 245)
+        Me.pass_ftp.Location = New System.Drawing.Point(120, 225)
         Me.pass_ftp.Name = "pass_ftp"
         Me.pass_ftp.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.pass_ftp.Size = New System.Drawing.Size(235, 20)
+        Me.pass_ftp.Size = New System.Drawing.Size(150, 20)
         Me.pass_ftp.TabIndex = 8
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(160, 280)
+        Me.Button1.Location = New System.Drawing.Point(170, 260)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(100, 25)
         Me.Button1.TabIndex = 9
         Me.Button1.Text = "Crear BD"
         Me.Button1.UseVisualStyleBackColor = True
         '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(12, 53)
+        Me.Label2.Name = "Label2"
+        Me.Label2.TabIndex = 10
+        Me.Label2.Text = "Contraseña"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(12, 108)
+        Me.Label3.Name = "Label3"
+        Me.Label3.TabIndex = 11
+        Me.Label3.Text = "Usuario"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(12, 138)
+        Me.Label4.Name = "Label4"
+        Me.Label4.TabIndex = 12
+        Me.Label4.Text = "Base de Datos"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(12, 168)
+        Me.Label5.Name = "Label5"
+        Me.Label5.TabIndex = 13
+        Me.Label5.Text = "Ruta FTP"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(12, 198)
+        Me.Label6.Name = "Label6"
+        Me.Label6.TabIndex = 14
+        Me.Label6.Text = "Usuario FTP"
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(12, 228)
+        Me.Label7.Name = "Label7"
+        Me.Label7.TabIndex = 15
+        Me.Label7.Text = "Contraseña FTP"
+        '
         'CrearBD
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(285, 320)
+        Me.ClientSize = New System.Drawing.Size(285, 300)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.pass_ftp)
         Me.Controls.Add(Me.usu_ftp)
@@ -125,6 +179,12 @@ Partial Class CrearBD
         Me.Controls.Add(Me.pass)
         Me.Controls.Add(Me.serv)
         Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.Label7)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -145,4 +205,10 @@ Partial Class CrearBD
     Friend WithEvents usu_ftp As System.Windows.Forms.TextBox
     Friend WithEvents pass_ftp As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
 End Class

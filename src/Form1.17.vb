@@ -97,9 +97,9 @@ Partial Public Class Form1
                 ' valid SQL, so the user filter is dropped and every record in the date range is
                 ' listed.
                 If columna = "()" Then
-                    sqlQuery.CommandText = "SELECT usuario,fecha,hora,ES FROM fichajes where (fecha between @fecha1 And @fecha2) order by Fecha ASC, Hora ASC"
+                    sqlQuery.CommandText = "SELECT usuario,fecha,hora,ES FROM fichajes where (fecha between @fecha1 And @fecha2) order by Fecha ASC, TIME(Hora) ASC"
                 Else
-                    sqlQuery.CommandText = "SELECT usuario,fecha,hora,ES FROM fichajes where " & columna & " and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, Hora ASC"
+                    sqlQuery.CommandText = "SELECT usuario,fecha,hora,ES FROM fichajes where " & columna & " and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, TIME(Hora) ASC"
                 End If
             Else
                 'En este caso en el combo box usuarios se ha seleccionado un usuario en concreto y por eso devolveremos las horas trabajadas del mismo en el rango de fechas seleccionado

@@ -227,7 +227,7 @@ Partial Public Class Form1
                 comando.Connection = DBCon
                 ' BETWEEN includes both dates. The bounds are the text of the two date fields,
                 ' passed as strings for MySQL to compare with fecha.
-                comando.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, Hora ASC"
+                comando.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, TIME(Hora) ASC"
                 comando.Parameters.AddWithValue("@codusuario", codusuario1)
                 comando.Parameters.AddWithValue("@fecha1", .fechalistadosemp1.Text)
                 comando.Parameters.AddWithValue("@fecha2", .fechalistadosemp2.Text)
@@ -659,7 +659,7 @@ Partial Public Class Form1
                     If DBCon IsNot Nothing Then DBCon.Close()
                     DBCon.Open()
                     Sqlquery1.Connection = DBCon
-                    Sqlquery1.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, Hora ASC"
+                    Sqlquery1.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, TIME(Hora) ASC"
                     ' Clockings are matched on USUARIOS.id as codusuario.
                     Sqlquery1.Parameters.AddWithValue("@codusuario", id)
                     Sqlquery1.Parameters.AddWithValue("@fecha1", .fechalistadosemp1.Text)
@@ -1008,7 +1008,7 @@ Partial Public Class Form1
                     If DBCon IsNot Nothing Then DBCon.Close()
                     DBCon.Open()
                     Sqlquery1.Connection = DBCon
-                    Sqlquery1.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, Hora ASC"
+                    Sqlquery1.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, TIME(Hora) ASC"
                     Sqlquery1.Parameters.AddWithValue("@codusuario", id)
                     Sqlquery1.Parameters.AddWithValue("@fecha1", .fechalistadosemp1.Text)
                     Sqlquery1.Parameters.AddWithValue("@fecha2", .fechalistadosemp2.Text)
@@ -1353,7 +1353,7 @@ Partial Public Class Form1
                     If DBCon IsNot Nothing Then DBCon.Close()
                     DBCon.Open()
                     Sqlquery1.Connection = DBCon
-                    Sqlquery1.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, Hora ASC"
+                    Sqlquery1.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, TIME(Hora) ASC"
                     Sqlquery1.Parameters.AddWithValue("@codusuario", id)
                     Sqlquery1.Parameters.AddWithValue("@fecha1", .fechalistadosemp1.Text)
                     Sqlquery1.Parameters.AddWithValue("@fecha2", .fechalistadosemp2.Text)

@@ -518,8 +518,8 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Lists one line per closed incident and per matching type description from Tipos_Incidencia.
-    ''' Incidents with NULL Hora_final are skipped.
+    ''' Lists one line per open incident (empty or NULL Hora_final) and per matching type
+    ''' description from Tipos_Incidencia. Closed incidents are skipped.
     ''' </summary>
     Public Sub empleadosincidencia()
         Dim empleados = empleinci
@@ -566,13 +566,13 @@ Partial Public Class Form1
                 Application.DoEvents()
 
                 Try
-                    ' emitei stays "" when Hora_final is NULL, so the branch below only runs for
-                    ' closed incidents.
+                    ' emitei stays "" when Hora_final is NULL or empty, so the branch below only
+                    ' runs for open incidents.
                     emitei = (mr4("Hora_final"))
                 Catch
 
                 End Try
-                If emitei = "" Then
+                If emitei <> "" Then
 
                 Else
 

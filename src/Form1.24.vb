@@ -530,6 +530,7 @@ Partial Public Class Form1
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
         listhorarios.Location = point
         listhorarios.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripLabel6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel6.Click
@@ -588,6 +589,7 @@ Partial Public Class Form1
         altausuario.Location = point
         configuracion.reclamado = "alta"
         altausuario.ShowDialog()
+        Enabled = True
 
     End Sub
 
@@ -599,6 +601,7 @@ Partial Public Class Form1
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
         departamentos.Location = point
         departamentos.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
@@ -620,6 +623,7 @@ Partial Public Class Form1
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
         secciones.Location = point
         secciones.ShowDialog()
+        Enabled = True
 
     End Sub
 

@@ -55,6 +55,7 @@ Partial Public Class Form1
         Dim ubicacion_xy As New Point(Me.Location.X + 209, Me.Location.Y + 25)
         tipoinici.Location = ubicacion_xy
         tipoinici.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripButton12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton12.Click
@@ -94,6 +95,7 @@ Partial Public Class Form1
         Dim ubicacion_xy As New Point(Me.Location.X + 209, Me.Location.Y + 25)
         Nhorario.Location = ubicacion_xy
         Nhorario.ShowDialog()
+        Enabled = True
     End Sub
 #End Region
     Private Sub ToolStripLabel8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel8.Click

@@ -164,7 +164,7 @@ Partial Public Class Form1
                 miComando2 = New MySqlCommand
                 miComando2.Connection = DBCon
 
-                consultaSQL2_1 = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, Hora ASC"
+                consultaSQL2_1 = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @fecha1 And @fecha2)  order by Fecha ASC, TIME(Hora) ASC"
                 miComando2.CommandText = consultaSQL2_1
                 miComando2.Parameters.AddWithValue("@codusuario", dato_buscando)
                 miComando2.Parameters.AddWithValue("@fecha1", fichtotal.fechalistadosemp1.Text)

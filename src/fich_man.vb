@@ -29,7 +29,8 @@ Public Class fich_man
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        Me.Hide()
+        ' Close, not Hide: under Mono a dialog ended by Hide leaves the main window disabled.
+        Me.Close()
     End Sub
 
     ' Each date box opens its calendar; the calendar writes the date as yyyy-MM-dd and hides

@@ -5,10 +5,11 @@ Public Class listinci
         Form1.inci = Split(CStr(linci.SelectedItem), " ")(0)
         Form1.tipo = "Incidencia"
         Form1.regincidencia()
-        Me.Hide()
+        ' Close, not Hide: under Mono a dialog ended by Hide leaves the main window disabled.
+        Me.Close()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class

@@ -10,12 +10,13 @@ Public Class registro
     End Sub
 
     ''' <summary>
-    ''' Sends the message to the maker through the SMTP server of servidor_correo:puerto_correo.
+    ''' Sends the message to the maker through the SMTP server of servidor_correo:puerto_correo, from the
+    ''' company e-mail of the settings window (My.Settings.email stays empty while unregistered).
     ''' When sending fails the text is kept in email_pendiente for Form1_Load to resend.
     ''' </summary>
     Public Sub enviar_Email(ByVal asunto As String, ByVal texto As String)
         Try
-            Dim mensaje As New System.Net.Mail.MailMessage(My.Settings.email, "info@velnenix.com", asunto, texto)
+            Dim mensaje As New System.Net.Mail.MailMessage(configuracion.email.Text, "info@velnenix.com", asunto, texto)
             Dim smtp As New System.Net.Mail.SmtpClient(My.Settings.servidor_correo, CInt(My.Settings.puerto_correo))
             smtp.Send(mensaje)
             My.Settings.enviado_email = True

@@ -26,6 +26,7 @@ Partial Class usuarios
         Me.RadioButton3 = New System.Windows.Forms.RadioButton
         Me.CheckBox1 = New System.Windows.Forms.CheckBox
         Me.CheckBox2 = New System.Windows.Forms.CheckBox
+        Me.CheckBox3 = New System.Windows.Forms.CheckBox
         Me.Button2 = New System.Windows.Forms.Button
         Me.DataGrid1 = New System.Windows.Forms.DataGridView
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -82,17 +83,26 @@ Partial Class usuarios
         Me.CheckBox1.Location = New System.Drawing.Point(270, 42)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.TabIndex = 5
-        Me.CheckBox1.Text = "Solo Activos"
+        Me.CheckBox1.Text = "Marcar sin huella"
         Me.CheckBox1.UseVisualStyleBackColor = True
         '
         'CheckBox2
         '
         Me.CheckBox2.AutoSize = True
-        Me.CheckBox2.Location = New System.Drawing.Point(380, 42)
+        Me.CheckBox2.Location = New System.Drawing.Point(500, 42)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.TabIndex = 6
         Me.CheckBox2.Text = "Todos los campos"
         Me.CheckBox2.UseVisualStyleBackColor = True
+        '
+        'CheckBox3
+        '
+        Me.CheckBox3.AutoSize = True
+        Me.CheckBox3.Location = New System.Drawing.Point(400, 42)
+        Me.CheckBox3.Name = "CheckBox3"
+        Me.CheckBox3.TabIndex = 9
+        Me.CheckBox3.Text = "Solo Activos"
+        Me.CheckBox3.UseVisualStyleBackColor = True
         '
         'Button2
         '
@@ -124,6 +134,7 @@ Partial Class usuarios
         Me.ClientSize = New System.Drawing.Size(760, 482)
         Me.Controls.Add(Me.DataGrid1)
         Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.CheckBox3)
         Me.Controls.Add(Me.CheckBox2)
         Me.Controls.Add(Me.CheckBox1)
         Me.Controls.Add(Me.RadioButton3)
@@ -150,6 +161,7 @@ Partial Class usuarios
     Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents DataGrid1 As System.Windows.Forms.DataGridView
 End Class

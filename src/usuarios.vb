@@ -4,8 +4,8 @@
 Public Class usuarios
 
     ''' <summary>
-    ''' Searches by name, member number or DNI. CheckBox1 is passed both as the red marking of rows
-    ''' without a print (as ToolStripButton3 passes it to showgrid) and as the active-only filter.
+    ''' Searches by name, member number or DNI. CheckBox1 marks rows without a print in red, as
+    ''' ToolStripButton3 and listusu pass it to showgrid; CheckBox3 lists active employees only.
     ''' </summary>
     Public Sub buscar()
         Dim opcion As String = "1"
@@ -13,11 +13,21 @@ Public Class usuarios
         If RadioButton3.Checked Then opcion = "3"
         Dim t As String = "0"
         If CheckBox1.Checked Then t = "1"
+        Dim activos As String = "0"
+        If CheckBox3.Checked Then activos = "1"
         If CheckBox2.Checked Then
-            Form1.showgrid_que_usuarios_todo(TextBox1.Text, opcion, t, t)
+            Form1.showgrid_que_usuarios_todo(TextBox1.Text, opcion, t, activos)
         Else
-            Form1.showgrid_que_usuarios(TextBox1.Text, opcion, t, t)
+            Form1.showgrid_que_usuarios(TextBox1.Text, opcion, t, activos)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Form1 narrows column 7 (huella_tomada) to width 1. Windows raises a width under MinimumWidth
+    ''' to it, Mono throws and skips the red marking, so the columns take a minimum of 1.
+    ''' </summary>
+    Private Sub DataGrid1_ColumnAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGrid1.ColumnAdded
+        e.Column.MinimumWidth = 1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
