@@ -68,7 +68,10 @@ Public Module Programa
         listo.WaitOne()
         marshal.Invoke(Sub()
                            Dim ajustes = RalroTor.My.MySettings.Default
-                           ajustes.Reset()
+                           ' The settings start as a new install's, whatever an earlier run saved.
+                           For Each p As Configuration.SettingsProperty In ajustes.Properties
+                               If p.PropertyType Is GetType(String) Then ajustes(p.Name) = CStr(p.DefaultValue)
+                           Next
                            ajustes.noenviarnada = "1"
                            Respuestas("MessageBox") = Sub(f) f.Close()
                            Respuestas("CrearBD") = Sub(f)
