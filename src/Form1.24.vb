@@ -330,8 +330,6 @@ Partial Public Class Form1
 
         Catch ex As Exception
             Conexion_externa()
-
-            dbCon_ext.Open()
         End Try
      
 

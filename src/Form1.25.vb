@@ -133,6 +133,7 @@ Partial Public Class Form1
 
         configuracion.Location = ubicacion_xy
         configuracion.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripButton17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton17.Click

@@ -94,7 +94,7 @@ Public Class Fichajes
                  With Forms.configuracion
                      .CheckBox4.Checked = True
                      .CheckBox3.Checked = True
-                     .tiempo.Text = "1"
+                     .tiempo.Text = "3"
                      .comando_Entrada.Text = "touch orden_entrada"
                      .comando_Salida.Text = "touch orden_salida"
                  End With
@@ -114,7 +114,7 @@ Public Class Fichajes
                  Forms.configuracion.comando_Salida.Text = ""
              End Sub)
         Assert.Equal("True/Bienvenido7/True/False", visto)
-        Assert.InRange(reloj.ElapsedMilliseconds, 900, 5000)
+        Assert.InRange(reloj.ElapsedMilliseconds, 2900, 8000)
         EnUI(Sub() Assert.False(Forms.bienv.Visible))
         Threading.Thread.Sleep(500)
         Assert.True(IO.File.Exists(IO.Path.Combine(Carpeta, "orden_entrada")))
