@@ -237,6 +237,9 @@ Partial Public Class Form1
         ' This call sits outside any Try. A failed insert throws to the caller, leaves DBCon open
         ' and skips both message boxes and the image update.
         SQL1.ExecuteNonQuery()
+        ' The row takes the next AUTO_INCREMENT id, which is not ultid's once the last employee was deleted.
+        ID = SQL1.LastInsertedId
+        altausuario.codalta.Text = ID
         DBCon.Close()
 
         MsgBox("Usuario guardado")

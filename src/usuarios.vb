@@ -22,14 +22,6 @@ Public Class usuarios
         End If
     End Sub
 
-    ''' <summary>
-    ''' Form1 narrows column 7 (huella_tomada) to width 1. Windows raises a width under MinimumWidth
-    ''' to it, Mono throws and skips the red marking, so the columns take a minimum of 1.
-    ''' </summary>
-    Private Sub DataGrid1_ColumnAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGrid1.ColumnAdded
-        e.Column.MinimumWidth = 1
-    End Sub
-
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         buscar()
     End Sub
@@ -54,5 +46,7 @@ Public Class usuarios
         Form1.llenarseccionesimport()
         Form1.llenarnumhorariosalta()
         Importar_desde_excel.ShowDialog()
+        ' Under Mono a dialog ended by Hide leaves this window disabled.
+        Enabled = True
     End Sub
 End Class
