@@ -3,13 +3,18 @@
 set -euo pipefail
 root=$(cd "$(dirname "$0")/.." && pwd)
 export DEBIAN_FRONTEND=noninteractive LANG=es_ES.UTF-8
-if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v mysqld_safe >/dev/null; then
-  apt-get update -q && apt-get install -y -q mono-complete xvfb xauth mariadb-server mariadb-client
+if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v mysqld_safe >/dev/null ||
+   ! command -v mysqldump >/dev/null || ! command -v vsftpd >/dev/null || ! command -v python3 >/dev/null; then
+  apt-get update -q && apt-get install -y -q mono-complete xvfb xauth mariadb-server mariadb-client vsftpd python3
 fi
 bash "$root/tests/mariadb.sh"
-# Stand-in for the maker's server: its database, and its host name pointed at this machine.
+# Stand-ins: the maker's server (its database, and its host name pointed at this machine).
 mysql -uroot -px < "$root/stubs/servidor_fabricante.sql"
 grep -q "www.velnenix.example" /etc/hosts || echo "127.0.0.1 www.velnenix.example" >> /etc/hosts
+# The mail server and web mode's FTP server stand-ins; they outlive this script.
+pgrep -f "smtp_sink.py /tmp/ralrotor-correos.txt" >/dev/null ||
+  setsid -f python3 "$root/stubs/smtp_sink.py" /tmp/ralrotor-correos.txt </dev/null >/dev/null 2>&1
+pgrep -x vsftpd >/dev/null || sh "$root/stubs/ftp_local.sh" ralrotor ralrotor >/dev/null 2>&1
 out="$root/tests/RalroTor.Tests/bin/Debug/net48"
 dotnet build "$root/tests/RalroTor.Tests/RalroTor.Tests.vbproj" >/dev/null || dotnet build "$root/tests/RalroTor.Tests/RalroTor.Tests.vbproj"
 # The runner goes beside the tests, so that StartupPath & "\Resources\x" (a plain file name under Mono,
