@@ -24,7 +24,7 @@ for f in "$root"/src/Resources/*; do cp "$f" "$out/../net48\\Resources\\$(basena
 cd "$out"
 # Mono may end the runner with another code when it aborts the program's UI thread at exit, so the
 # result is read from the runner's summary.
-xvfb-run -a mono xunit.console.exe RalroTor.Tests.dll -noappdomain -parallel none 2>&1 | tee resultado.txt || true
+timeout 1800 xvfb-run -a mono xunit.console.exe RalroTor.Tests.dll -noappdomain -parallel none 2>&1 | tee resultado.txt || true
 read -r total errores fallos < <(grep -o "Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*" resultado.txt | tr -dc '0-9 ' | xargs)
 echo "$((total - errores - fallos)) passed, $((errores + fallos)) failed"
 [ "$total" -gt 0 ] && [ "$errores" -eq 0 ] && [ "$fallos" -eq 0 ]

@@ -17,6 +17,7 @@ Public Module Programa
     Public ReadOnly Respuestas As New Dictionary(Of String, Action(Of Form))
     Private marshal As Control
     Private ReadOnly atendidas As New HashSet(Of Form)
+    Private ReadOnly fallos As New Dictionary(Of Form, Integer)
 
     ''' <summary>Runs accion on the UI thread, starting the program the first time.</summary>
     Public Sub EnUI(ByVal accion As Action)
@@ -99,7 +100,14 @@ Public Module Programa
             atendidas.Add(f)
             Dim respuesta = Respuestas(nombre)
             marshal.BeginInvoke(Sub()
-                                    respuesta(f)
+                                    Try
+                                        respuesta(f)
+                                    Catch ex As Exception
+                                        ' A window still setting itself up is answered again at the next tick;
+                                        ' one that keeps failing is closed, so that its caller goes on.
+                                        fallos(f) = If(fallos.ContainsKey(f), fallos(f), 0) + 1
+                                        If fallos(f) > 20 Then f.Close()
+                                    End Try
                                     atendidas.Remove(f)
                                 End Sub)
         Next
