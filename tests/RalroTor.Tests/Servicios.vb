@@ -191,6 +191,35 @@ Public Class Servicios
     End Sub
 
     <Fact>
+    Sub J33f_el_aviso_de_error_de_traduccion_llega_al_servidor_y_por_correo()
+        Dim palabra = "Buscarr" & Guid.NewGuid().ToString("N")
+        Dim remite = ""
+        ConServidor(Sub()
+                        EnUI(Sub()
+                                 Dim antes = Respuestas("configuracion")
+                                 Respuestas("configuracion") = Sub(f)
+                                                                   With Forms.configuracion
+                                                                       remite = .email.Text
+                                                                       .email.Text = "empresa@prueba.example"
+                                                                       .VENT_ERR_T.Text = "Fichajes"
+                                                                       .PAL_ERR_T.Text = palabra
+                                                                       .TRAD_cOR_ERR_T.Text = "Buscar"
+                                                                       .Button11.PerformClick()
+                                                                       .email.Text = remite
+                                                                       .Button1.PerformClick()
+                                                                   End With
+                                                               End Sub
+                                 Forms.Form1.ToolStripButton16.PerformClick()
+                                 Respuestas("configuracion") = antes
+                             End Sub)
+                    End Sub)
+        Dim aviso = "Error Traduccion VELTEVIK Retail 2 en ventana Fichajes la palabra incorrecta es " & palabra & " la correcta seria Buscar"
+        Assert.Equal(1L, Valor("SELECT COUNT(*) FROM velnenix_interna.incidencias_licenciabdc946111b3 WHERE descripcion_error = @p0", "VELTEVIK Retail 2 - " & aviso))
+        Assert.Contains(aviso, IO.File.ReadAllText(Correos))
+        Assert.Equal("True", Ajustes.enviado_email)
+    End Sub
+
+    <Fact>
     Sub J34_acerca_de_muestra_las_versiones_y_la_importacion_su_ayuda()
         Dim version = "", versionbd = "", tema = "", explicacion = ""
         EnUI(Sub()

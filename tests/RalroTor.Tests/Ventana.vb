@@ -419,29 +419,6 @@ Public Class Ventana
     End Sub
 
     <Fact>
-    Sub J25e_el_aviso_de_error_de_traduccion_queda_pendiente_de_envio_sin_correo()
-        Dim ajustes = RalroTor.My.MySettings.Default
-        Dim puerto = ajustes.puerto_correo
-        ajustes.puerto_correo = "1" ' nothing listens there
-        Try
-            EnUI(Sub()
-                     EnAjustes(Sub()
-                                   With Forms.configuracion
-                                       .VENT_ERR_T.Text = "Fichajes"
-                                       .PAL_ERR_T.Text = "Buscarr"
-                                       .TRAD_cOR_ERR_T.Text = "Buscar"
-                                       .Button11.PerformClick()
-                                   End With
-                               End Sub)
-                 End Sub)
-        Finally
-            ajustes.puerto_correo = puerto
-        End Try
-        Assert.False(CBool(ajustes.enviado_email))
-        Assert.Equal("Error Traduccion VELTEVIK Retail 2 en ventana Fichajes la palabra incorrecta es Buscarr la correcta seria Buscar", ajustes.email_pendiente)
-    End Sub
-
-    <Fact>
     Sub J26_la_impresora_de_partes_se_elige_en_el_dialogo_y_solo_se_guarda_al_aceptar()
         Dim ajustes = RalroTor.My.MySettings.Default
         Dim elegida = "?"
