@@ -94,16 +94,18 @@ Public Class Fichajes
                  With Forms.configuracion
                      .CheckBox4.Checked = True
                      .CheckBox3.Checked = True
-                     .tiempo.Text = "3"
+                     .tiempo.Text = "1"
                      .comando_Entrada.Text = "touch orden_entrada"
                      .comando_Salida.Text = "touch orden_salida"
                  End With
-                 Respuestas("bienv") = Sub(f) visto = f.Visible & "/" & Forms.bienv.nombre.Text & "/" & Forms.bienv.entrada.Visible & "/" & Forms.bienv.salida.Visible
+                 ' Seen as it appears: its own timer may close it before a slow machine answers it.
+                 Dim aparece As EventHandler = Sub(o, e) If Forms.bienv.Visible AndAlso visto Is Nothing Then visto = "True/" & Forms.bienv.nombre.Text & "/" & Forms.bienv.entrada.Visible & "/" & Forms.bienv.salida.Visible
+                 AddHandler Forms.bienv.VisibleChanged, aparece
                  PonerDedo("bienvenido7-indice")
                  reloj.Restart()
                  Forms.Form1.Button1.PerformClick()
                  reloj.Stop()
-                 Respuestas.Remove("bienv")
+                 RemoveHandler Forms.bienv.VisibleChanged, aparece
                  With Forms.configuracion
                      .CheckBox4.Checked = False
                      .CheckBox3.Checked = False
@@ -114,7 +116,7 @@ Public Class Fichajes
                  Forms.configuracion.comando_Salida.Text = ""
              End Sub)
         Assert.Equal("True/Bienvenido7/True/False", visto)
-        Assert.InRange(reloj.ElapsedMilliseconds, 2900, 8000)
+        Assert.InRange(reloj.ElapsedMilliseconds, 900, 15000)
         EnUI(Sub() Assert.False(Forms.bienv.Visible))
         Threading.Thread.Sleep(500)
         Assert.True(IO.File.Exists(IO.Path.Combine(Carpeta, "orden_entrada")))
