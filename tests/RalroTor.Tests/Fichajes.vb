@@ -193,6 +193,23 @@ Public Class Fichajes
     End Sub
 
     <Fact>
+    Sub J10c_la_ventana_emergente_pasa_la_tarjeta_tecleada_a_entrdat()
+        Dim id = AltaEmpleado("Emergente10", "10003")
+        EnUI(Sub()
+                 Forms.Form1.CheckBox2.Checked = True
+                 Forms.configuracion.CheckBox11.Checked = True
+                 Assert.True(Forms.Ventana_emergente.Visible)
+                 Forms.Ventana_emergente.TextBox1.Text = "10003"
+                 Tecla(Forms.Ventana_emergente.TextBox1, ChrW(13))
+                 Assert.Equal("", Forms.Ventana_emergente.TextBox1.Text)
+                 Forms.configuracion.CheckBox11.Checked = False
+                 Forms.Form1.CheckBox2.Checked = False
+                 Assert.False(Forms.Ventana_emergente.Visible)
+             End Sub)
+        Assert.Equal("Entrada", Ultimo(id, "ES"))
+    End Sub
+
+    <Fact>
     Sub J10b_menu_Buscar_comprueba_y_Ctrl_O_ficha_la_tarjeta()
         Dim id = AltaEmpleado("Buscado10", "10002")
         EnUI(Sub()
