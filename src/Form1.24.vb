@@ -245,6 +245,7 @@ Partial Public Class Form1
             consola.TextBox2.Text = Now.ToString & " -> Consola Iniciada"
             consola.TextBox2.Text = consola.TextBox2.Text & vbCrLf & Now.ToString & " -> Esperando comando..."
             consola.ShowDialog()
+            Enabled = True
         Else
             MsgBox("Codigo de Acceso a Consola Erroneo")
         End If
@@ -305,6 +306,7 @@ Partial Public Class Form1
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
         empleact.Location = point
         empleact.ShowDialog()
+        Enabled = True
 
     End Sub
 
@@ -314,6 +316,7 @@ Partial Public Class Form1
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
         empleinci.Location = point
         empleinci.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ImpresoraDePartesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -654,6 +657,7 @@ Partial Public Class Form1
         listfich.Location = point
 
         listfich.ShowDialog()
+        Enabled = True
 
     End Sub
 
@@ -687,6 +691,7 @@ Partial Public Class Form1
 
 
         fichemp.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
@@ -713,6 +718,7 @@ Partial Public Class Form1
         fichtotal.DataGrid4.DataSource = Nothing
         fichtotal.Location = point
         fichtotal.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
@@ -721,6 +727,7 @@ Partial Public Class Form1
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
         empleact.Location = point
         empleact.ShowDialog()
+        Enabled = True
     End Sub
 
 

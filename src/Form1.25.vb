@@ -78,6 +78,7 @@ Partial Public Class Form1
         Listadoinci.DataGrid4.DataSource = Nothing
         Listadoinci.Location = ubicacion_xy
         Listadoinci.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub ToolStripButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton13.Click
@@ -86,6 +87,7 @@ Partial Public Class Form1
         Dim ubicacion_xy As New Point(Me.Location.X + 209, Me.Location.Y + 25)
         empleinci.Location = ubicacion_xy
         empleinci.ShowDialog()
+        Enabled = True
     End Sub
 
 

@@ -55,6 +55,7 @@ Partial Public Class configuracion
         listfich_Auto.DataGrid4.DataSource = Nothing
         listfich_Auto.Location = posicion
         listfich_Auto.ShowDialog()
+        Enabled = True
     End Sub
 
     Private Sub CheckBox63_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox63.CheckedChanged

@@ -18,6 +18,8 @@ Public Class Informes
                                       End Sub
                  boton().PerformClick()
                  Respuestas.Remove(nombre)
+                 ' Closed by its Cerrar (Hide), the report gives the main window back.
+                 If fallo Is Nothing Then Assert.True(Forms.Form1.Enabled)
              End Sub)
         If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
     End Sub

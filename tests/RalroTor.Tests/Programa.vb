@@ -18,7 +18,6 @@ Public Module Programa
     Private marshal As Control
     Private ReadOnly atendidas As New HashSet(Of Form)
     Private ReadOnly fallos As New Dictionary(Of Form, Integer)
-    Private ReadOnly vistas As New HashSet(Of Form)
 
     ''' <summary>Runs accion on the UI thread, starting the program the first time.</summary>
     Public Sub EnUI(ByVal accion As Action)
@@ -93,12 +92,6 @@ Public Module Programa
             If Not f.Visible Then Continue For
             Dim nombre = If(f.GetType().Name.Contains("MessageBox"), "MessageBox", f.GetType().Name)
             If Not Respuestas.ContainsKey(nombre) OrElse atendidas.Contains(f) Then Continue For
-            ' As a user does, a window is answered once it has been up for a tick: answered at once, Mono
-            ' may not yet have finished starting its modal loop.
-            If Not vistas.Remove(f) Then
-                vistas.Add(f)
-                Continue For
-            End If
             If nombre = "MessageBox" Then
                 Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Mensajes.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
