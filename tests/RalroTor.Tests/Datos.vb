@@ -16,12 +16,13 @@ Public Module Datos
         Valor("INSERT INTO Horarios(" & String.Join(",", dias) & ") VALUES(" & String.Join(",", valores) & ")")
     End Sub
 
-    ''' <summary>Adds an employee through TSB2's window, with a print when a finger is given.</summary>
-    Public Function AltaEmpleado(ByVal nombre As String, ByVal tarjeta As String, Optional ByVal dedo As String = Nothing) As Integer
+    ''' <summary>Adds an employee through TSB2's window, with a print when a finger is given and a photo when a file is.</summary>
+    Public Function AltaEmpleado(ByVal nombre As String, ByVal tarjeta As String, Optional ByVal dedo As String = Nothing, Optional ByVal foto As String = Nothing) As Integer
         Semilla()
         EnUI(Sub()
-                 Respuestas("altausuario") = Sub(f)
+                 Responder("altausuario", Sub(f)
                                                  With Forms.altausuario
+                                                     If foto IsNot Nothing Then Responder("DialogForm", Sub(d) ElegirArchivo(Forms.altausuario.OpenFileDialog1, foto), Sub() Forms.altausuario.Button4.PerformClick())
                                                      .nombrealta.Text = nombre
                                                      .apellidosalta.Text = "Prueba"
                                                      .n_tarjeta.Text = tarjeta
@@ -32,10 +33,15 @@ Public Module Datos
                                                      .Button1.PerformClick()
                                                      .Button2.PerformClick()
                                                  End With
-                                             End Sub
-                 Forms.Form1.ToolStripButton2.PerformClick()
-                 Respuestas.Remove("altausuario")
+                                             End Sub, Sub() Forms.Form1.ToolStripButton2.PerformClick())
              End Sub)
         Return CInt(Valor("SELECT MAX(id) FROM USUARIOS WHERE nombre = @p0", nombre))
     End Function
+
+    ''' <summary>Types the file name into the open-file dialog and presses Open.</summary>
+    Public Sub ElegirArchivo(ByVal dialogo As FileDialog, ByVal ruta As String)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialogo)
+        CType(campo("fileNameComboBox"), ComboBox).Text = ruta
+        CType(campo("openSaveButton"), Button).PerformClick()
+    End Sub
 End Module

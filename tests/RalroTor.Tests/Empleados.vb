@@ -6,10 +6,7 @@ Public Class Empleados
         Dim id = AltaEmpleado("Ana", "1001", "ana-indice")
         Assert.Equal("1001", Valor("SELECT n_tarjeta FROM USUARIOS WHERE id = @p0", id))
         Assert.Equal("1", CStr(Valor("SELECT huella_tomada FROM USUARIOS WHERE id = @p0", id)))
-        PonerDedo("ana-indice")
-        Dim encontrado As String = ""
-        EnUI(Sub() encontrado = NSDK.NDSK_IdentifyUser(NSDK.NDSK_GetHuella(), 5))
-        Assert.Equal(CStr(id), encontrado)
+        Assert.Equal(CStr(id), Identificar("ana-indice"))
     End Sub
 
     <Fact>
@@ -19,24 +16,7 @@ Public Class Empleados
         Using b As New Bitmap(400, 300)
             b.Save(foto)
         End Using
-        EnUI(Sub()
-                 Respuestas("altausuario") = Sub(f)
-                                                 With Forms.altausuario
-                                                     Respuestas("DialogForm") = Sub(d) ElegirArchivo(Forms.altausuario.OpenFileDialog1, foto)
-                                                     .Button4.PerformClick()
-                                                     Respuestas.Remove("DialogForm")
-                                                     .nombrealta.Text = "Bea17b"
-                                                     .departamentoALTA.SelectedIndex = 1
-                                                     .seccionalta.SelectedIndex = 1
-                                                     .horarioALTA.SelectedIndex = 1
-                                                     .Button1.PerformClick()
-                                                     .Button2.PerformClick()
-                                                 End With
-                                             End Sub
-                 Forms.Form1.ToolStripButton2.PerformClick()
-                 Respuestas.Remove("altausuario")
-             End Sub)
-        Dim id = Valor("SELECT MAX(id) FROM USUARIOS WHERE nombre = 'Bea17b'")
+        Dim id = AltaEmpleado("Bea17b", "", foto:=foto)
         Assert.Equal(foto, Valor("SELECT filename FROM USUARIOS WHERE id = @p0", id))
         Using imagen = Image.FromStream(New IO.MemoryStream(CType(Valor("SELECT imagen FROM USUARIOS WHERE id = @p0", id), Byte())))
             Assert.Equal(New Size(220, 220), imagen.Size)
@@ -48,7 +28,7 @@ Public Class Empleados
         Semilla()
         Dim abierto As String = "", reconexion As Boolean = True
         EnUI(Sub()
-                 Respuestas("altausuario") = Sub(f)
+                 Responder("altausuario", Sub(f)
                                                  With Forms.altausuario
                                                      .apellidosalta.Text = "SinNombre17c"
                                                      .departamentoALTA.SelectedIndex = 1
@@ -60,9 +40,7 @@ Public Class Empleados
                                                      reconexion = Forms.Form1.Timer_Reconexion_huellas.Enabled
                                                      .Button3.PerformClick()
                                                  End With
-                                             End Sub
-                 Forms.Form1.ToolStripButton2.PerformClick()
-                 Respuestas.Remove("altausuario")
+                                             End Sub, Sub() Forms.Form1.ToolStripButton2.PerformClick())
              End Sub)
         Assert.Equal("( * ) = Campos obligatorios", Mensajes.Last())
         Assert.Equal("alta", abierto)
@@ -167,12 +145,10 @@ Public Class Empleados
     Sub J19d_exportar_escribe_el_listado_de_usuarios()
         Dim id = AltaEmpleado("Mario19d", "1907")
         EnFicha(id, Sub(l)
-                        Respuestas("Form") = Sub(f)
+                        Responder("Form", Sub(f)
                                                  f.Controls.OfType(Of TextBox)().First().Text = "usuarios19d"
                                                  f.AcceptButton.PerformClick()
-                                             End Sub
-                        l.Button5.PerformClick()
-                        Respuestas.Remove("Form")
+                                             End Sub, Sub() l.Button5.PerformClick())
                     End Sub, "Mario19d")
         Dim csv = IO.File.ReadAllLines(IO.Path.Combine(Carpeta, "c:\Informes\Informe - usuarios19d.csv"))
         Assert.Equal(CStr(id) & ";;Mario19d;Prueba;;;;0", csv(1))
@@ -217,12 +193,10 @@ Public Class Empleados
 
     ''' <summary>Opens TSB3's list, runs accion on it and closes it.</summary>
     Private Shared Sub EnUsuarios(ByVal accion As Action(Of usuarios))
-        Respuestas("usuarios") = Sub(f)
+        Responder("usuarios", Sub(f)
                                      accion(Forms.usuarios)
                                      Forms.usuarios.Close()
-                                 End Sub
-        Forms.Form1.ToolStripButton3.PerformClick()
-        Respuestas.Remove("usuarios")
+                                 End Sub, Sub() Forms.Form1.ToolStripButton3.PerformClick())
     End Sub
 
     ''' <summary>Double-clicks a row of the list, as the user opens one employee.</summary>
@@ -255,10 +229,4 @@ Public Class Empleados
         Return encontrado
     End Function
 
-    ''' <summary>Types the file name into the open-file dialog and presses Open.</summary>
-    Private Shared Sub ElegirArchivo(ByVal dialogo As FileDialog, ByVal ruta As String)
-        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialogo)
-        CType(campo("fileNameComboBox"), ComboBox).Text = ruta
-        CType(campo("openSaveButton"), Button).PerformClick()
-    End Sub
 End Class

@@ -14,7 +14,7 @@ Public Class Estructura
         Semilla()
         Dim nombre = Unico("Dep"), id = 0, siguiente = "", panel = "", enLista = False, activo = True
         EnUI(Sub()
-                 Respuestas("departamentos") = Sub(f)
+                 Responder("departamentos", Sub(f)
                                                    With Forms.departamentos
                                                        .descdepartamento.Text = nombre
                                                        .Button1.PerformClick()
@@ -28,9 +28,7 @@ Public Class Estructura
                                                        activo = .guardep.Enabled
                                                        .Button2.PerformClick()
                                                    End With
-                                               End Sub
-                 Forms.Form1.ToolStripButton5.PerformClick()
-                 Respuestas.Remove("departamentos")
+                                               End Sub, Sub() Forms.Form1.ToolStripButton5.PerformClick())
              End Sub)
         Assert.Equal(CStr(id + 1), siguiente)
         Assert.True(enLista)
@@ -45,7 +43,7 @@ Public Class Estructura
         Dim ultimo = Valor("SELECT MAX(id) FROM DEPARTAMENTOS"), antes = Mensajes.Count
         Dim nombre = Valor("SELECT descripcion FROM DEPARTAMENTOS WHERE id = @p0", ultimo)
         EnUI(Sub()
-                 Respuestas("departamentos") = Sub(f)
+                 Responder("departamentos", Sub(f)
                                                    With Forms.departamentos
                                                        .descdepartamento.Text = ""
                                                        .Button1.PerformClick()
@@ -54,9 +52,7 @@ Public Class Estructura
                                                        .guardep.PerformClick()
                                                        .Button2.PerformClick()
                                                    End With
-                                               End Sub
-                 Forms.Form1.ToolStripButton5.PerformClick()
-                 Respuestas.Remove("departamentos")
+                                               End Sub, Sub() Forms.Form1.ToolStripButton5.PerformClick())
              End Sub)
         Assert.Equal({"Introduzca Descripcion del Departamento, por favor", "Introduzca Descripcion del Departamento, por favor"}, Mensajes.Skip(antes))
         Assert.Equal(ultimo, Valor("SELECT MAX(id) FROM DEPARTAMENTOS"))
@@ -68,7 +64,7 @@ Public Class Estructura
         Semilla()
         Dim nombre = Unico("Sec"), id = 0, panel = "", departamento = ""
         EnUI(Sub()
-                 Respuestas("secciones") = Sub(f)
+                 Responder("secciones", Sub(f)
                                                With Forms.secciones
                                                    .depsec.SelectedIndex = 1
                                                    departamento = CStr(.depsec.SelectedItem)
@@ -81,9 +77,7 @@ Public Class Estructura
                                                    .guarsec.PerformClick()
                                                    .Button2.PerformClick()
                                                End With
-                                           End Sub
-                 Forms.Form1.ToolStripButton6.PerformClick()
-                 Respuestas.Remove("secciones")
+                                           End Sub, Sub() Forms.Form1.ToolStripButton6.PerformClick())
              End Sub)
         Assert.StartsWith("1 - ", departamento)
         Assert.Equal(id & "|" & departamento & "|" & nombre, panel)
@@ -95,7 +89,7 @@ Public Class Estructura
         Semilla()
         Dim ultimo = Valor("SELECT MAX(id) FROM secciones"), antes = Mensajes.Count
         EnUI(Sub()
-                 Respuestas("secciones") = Sub(f)
+                 Responder("secciones", Sub(f)
                                                With Forms.secciones
                                                    .depsec.SelectedIndex = 0
                                                    .descseccion.Text = "Sin departamento"
@@ -105,9 +99,7 @@ Public Class Estructura
                                                    .Button1.PerformClick()
                                                    .Button2.PerformClick()
                                                End With
-                                           End Sub
-                 Forms.Form1.ToolStripButton6.PerformClick()
-                 Respuestas.Remove("secciones")
+                                           End Sub, Sub() Forms.Form1.ToolStripButton6.PerformClick())
              End Sub)
         Assert.Equal({"Seleccione Departamento, por favor", "Introduzca Descripccion de la Seccion, por favor"}, Mensajes.Skip(antes))
         Assert.Equal(ultimo, Valor("SELECT MAX(id) FROM secciones"))
@@ -117,7 +109,7 @@ Public Class Estructura
     Sub J23_horario_nuevo_y_cambiado()
         Dim numero = "", cargado = ""
         EnUI(Sub()
-                 Respuestas("Nhorario") = Sub(f)
+                 Responder("Nhorario", Sub(f)
                                               With Forms.Nhorario
                                                   numero = .Numnhorario.Text
                                                   .hentr1_0.Text = "08:00" : .hsal1_0.Text = "14:00" : .hentr2_0.Text = "16:00" : .hsal2_0.Text = "19:00"
@@ -125,15 +117,13 @@ Public Class Estructura
                                                   .hentr1_6.Text = "10:00" : .labo_6.Checked = False
                                                   .Button1.PerformClick()
                                               End With
-                                          End Sub
-                 Forms.Form1.ToolStripButton14.PerformClick()
-                 Respuestas.Remove("Nhorario")
+                                          End Sub, Sub() Forms.Form1.ToolStripButton14.PerformClick())
              End Sub)
         Dim id = CInt(Valor("SELECT MAX(id) FROM Horarios"))
         Assert.Equal(CStr(id), numero)
         Assert.Equal("08:00|14:00|16:00|19:00|1|10:00|0", Valor("SELECT CONCAT_WS('|', LHE1, LHS1, LHE2, LHS2, LL, DHE1, DL) FROM Horarios WHERE id = @p0", id))
         EnUI(Sub()
-                 Respuestas("listhorarios") = Sub(f)
+                 Responder("listhorarios", Sub(f)
                                                   With Forms.listhorarios
                                                       .hentr1_0.Text = "" : .hentr1_6.Text = ""
                                                       .snhorario.SelectedIndex = .snhorario.Items.IndexOf(id)
@@ -142,9 +132,7 @@ Public Class Estructura
                                                       .hsal2_0.Text = "20:00" : .labo_6.Checked = True
                                                       .Button2.PerformClick()
                                                   End With
-                                              End Sub
-                 Forms.Form1.ToolStripButton15.PerformClick()
-                 Respuestas.Remove("listhorarios")
+                                              End Sub, Sub() Forms.Form1.ToolStripButton15.PerformClick())
              End Sub)
         Assert.Equal("08:00|19:00|True|10:00|False", cargado)
         Assert.Equal("08:00|20:00|1|10:00|1", Valor("SELECT CONCAT_WS('|', LHE1, LHS2, LL, DHE1, DL) FROM Horarios WHERE id = @p0", id))
@@ -179,21 +167,17 @@ Public Class Estructura
         Dim mostrados As String() = Nothing, lista As String() = Nothing
         Try
             EnUI(Sub()
-                     Respuestas("tipoinici") = Sub(f)
+                     Responder("tipoinici", Sub(f)
                                                    With Forms.tipoinici
                                                        mostrados = { .t1, .t2, .t3, .t4, .t5, .t6, .t7, .t8, .t9}.Select(Function(t) t.Text).ToArray()
                                                        .t9.Text = nuevo
                                                        .Button1.PerformClick()
                                                    End With
-                                               End Sub
-                     Forms.Form1.ToolStripButton11.PerformClick()
-                     Respuestas("listinci") = Sub(f)
+                                               End Sub, Sub() Forms.Form1.ToolStripButton11.PerformClick())
+                     Responder("listinci", Sub(f)
                                                   lista = Forms.listinci.linci.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray()
                                                   Forms.listinci.Button2.PerformClick()
-                                              End Sub
-                     Forms.Form1.Button2.PerformClick()
-                     Respuestas.Remove("tipoinici")
-                     Respuestas.Remove("listinci")
+                                              End Sub, Sub() Forms.Form1.Button2.PerformClick())
                  End Sub)
             Assert.Equal(antiguo, mostrados(8))
             For i = 1 To 9

@@ -117,9 +117,8 @@ Public Class Incidencias
 
     ''' <summary>Sets up the automatic clock-out in the settings window (TSB16) and lets its timer run.</summary>
     Private Sub SalidaAutomatica(ByVal activa As Boolean, ByVal departamento As String)
-        Dim antes = Respuestas("configuracion")
         EnUI(Sub()
-                 Respuestas("configuracion") = Atender(Sub()
+                 Responder("configuracion", Atender(Sub()
                                                            With Forms.configuracion
                                                                If departamento IsNot Nothing Then
                                                                    .departamento.SelectedItem = .departamento.Items.Cast(Of String).First(Function(d) d.StartsWith(departamento & " - "))
@@ -132,9 +131,7 @@ Public Class Incidencias
                                                                .Timer1.Interval = If(activa, 100, 50000)
                                                                .CheckBox9.Checked = activa
                                                            End With
-                                                       End Sub)
-                 Forms.Form1.ToolStripButton16.PerformClick()
-                 Respuestas("configuracion") = antes
+                                                       End Sub), Sub() Forms.Form1.ToolStripButton16.PerformClick())
              End Sub)
         Comprobar()
     End Sub

@@ -8,16 +8,14 @@ Public Class Informes
     Private Shared Sub Abrir(ByVal nombre As String, ByVal boton As Func(Of ToolStripButton), ByVal accion As Action(Of Form))
         Dim fallo As Exception = Nothing
         EnUI(Sub()
-                 Respuestas(nombre) = Sub(f)
+                 Responder(nombre, Sub(f)
                                           Try
                                               accion(f)
                                           Catch ex As Exception
                                               fallo = ex
                                           End Try
                                           f.Hide()
-                                      End Sub
-                 boton().PerformClick()
-                 Respuestas.Remove(nombre)
+                                      End Sub, Sub() boton().PerformClick())
                  ' Closed by its Cerrar (Hide), the report gives the main window back.
                  If fallo Is Nothing Then Assert.True(Forms.Form1.Enabled)
              End Sub)
@@ -30,12 +28,10 @@ Public Class Informes
 
     ''' <summary>Answers Exportar's file-name prompt (a plain Form) and returns the file it writes.</summary>
     Private Shared Function Exportar(ByVal boton As Button, ByVal nombre As String) As String()
-        Respuestas("Form") = Sub(g)
+        Responder("Form", Sub(g)
                                  g.Controls.OfType(Of TextBox).First().Text = nombre
                                  CType(g.AcceptButton, Button).PerformClick()
-                             End Sub
-        boton.PerformClick()
-        Respuestas.Remove("Form")
+                             End Sub, Sub() boton.PerformClick())
         Return IO.File.ReadAllLines(IO.Path.Combine(Carpeta, "c:\Informes\Informe - " & nombre & ".csv"))
     End Function
 

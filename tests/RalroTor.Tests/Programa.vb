@@ -35,6 +35,18 @@ Public Module Programa
         If fallo IsNot Nothing Then ExceptionDispatchInfo.Capture(fallo).Throw()
     End Sub
 
+    ''' <summary>Runs abrir with the window of that name answered by respuesta; the answer before it is back afterwards.</summary>
+    Public Sub Responder(ByVal nombre As String, ByVal respuesta As Action(Of Form), ByVal abrir As Action)
+        Dim antes As Action(Of Form) = Nothing
+        Dim habia = Respuestas.TryGetValue(nombre, antes)
+        Respuestas(nombre) = respuesta
+        Try
+            abrir()
+        Finally
+            If habia Then Respuestas(nombre) = antes Else Respuestas.Remove(nombre)
+        End Try
+    End Sub
+
     Public Function Valor(ByVal sql As String, ParamArray parametros() As Object) As Object
         Using con As New MySqlConnection(Conexion)
             con.Open()

@@ -29,15 +29,12 @@ Public Class Servicios
     Sub J32_el_registro_muestra_el_numero_de_maquina_y_la_instalacion_sigue_sin_registrar()
         Dim maquina = "", serieVisible = True, continuar = True
         EnUI(Sub()
-                 Dim antes = Respuestas("registro")
-                 Respuestas("registro") = Sub(f)
+                 Responder("registro", Sub(f)
                                               maquina = Forms.registro.nmaquina.Text
                                               serieVisible = Forms.registro.Label9.Visible
                                               continuar = Forms.registro.Button3.Enabled
                                               f.Close()
-                                          End Sub
-                 Forms.Form1.ToolStripButton26.PerformClick()
-                 Respuestas("registro") = antes
+                                          End Sub, Sub() Forms.Form1.ToolStripButton26.PerformClick())
              End Sub)
         Assert.Matches("^\d{4}(-\d{4}){7}$", maquina)
         Assert.False(serieVisible)
@@ -196,8 +193,7 @@ Public Class Servicios
         Dim remite = ""
         ConServidor(Sub()
                         EnUI(Sub()
-                                 Dim antes = Respuestas("configuracion")
-                                 Respuestas("configuracion") = Sub(f)
+                                 Responder("configuracion", Sub(f)
                                                                    With Forms.configuracion
                                                                        remite = .email.Text
                                                                        .email.Text = "empresa@prueba.example"
@@ -208,9 +204,7 @@ Public Class Servicios
                                                                        .email.Text = remite
                                                                        .Button1.PerformClick()
                                                                    End With
-                                                               End Sub
-                                 Forms.Form1.ToolStripButton16.PerformClick()
-                                 Respuestas("configuracion") = antes
+                                                               End Sub, Sub() Forms.Form1.ToolStripButton16.PerformClick())
                              End Sub)
                     End Sub)
         Dim aviso = "Error Traduccion VELTEVIK Retail 2 en ventana Fichajes la palabra incorrecta es " & palabra & " la correcta seria Buscar"
@@ -256,17 +250,13 @@ Public Class Servicios
     ''' <summary>TSB20's window: Button1, with the save dialog answered with archivo.</summary>
     Private Shared Sub CopiaEn(ByVal archivo As String)
         EnUI(Sub()
-                 Respuestas("DialogForm") = Sub(f)
+                 Responder("DialogForm", Sub(f)
                                                 f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text.EndsWith(".sql")).Text = archivo
                                                 CType(f.AcceptButton, Button).PerformClick()
-                                            End Sub
-                 Respuestas("copia") = Sub(f)
-                                           Forms.copia.Button1.PerformClick()
-                                           f.Close()
-                                       End Sub
-                 Forms.Form1.ToolStripButton20.PerformClick()
-                 Respuestas.Remove("DialogForm")
-                 Respuestas.Remove("copia")
+                                            End Sub, Sub() Responder("copia", Sub(f)
+                                                                                 Forms.copia.Button1.PerformClick()
+                                                                                 f.Close()
+                                                                             End Sub, Sub() Forms.Form1.ToolStripButton20.PerformClick()))
              End Sub)
     End Sub
 

@@ -13,18 +13,15 @@ Public Class Ventana
 
     ''' <summary>Opens the settings window by TSB16, does what the user does there and closes it (Button1). Runs in EnUI.</summary>
     Private Shared Sub EnAjustes(ByVal accion As Action)
-        Dim antes = Respuestas("configuracion")
         Dim fallo As Exception = Nothing
-        Respuestas("configuracion") = Sub(f)
+        Responder("configuracion", Sub(f)
                                           Try
                                               accion()
                                           Catch ex As Exception
                                               fallo = ex
                                           End Try
                                           Forms.configuracion.Button1.PerformClick()
-                                      End Sub
-        Forms.Form1.ToolStripButton16.PerformClick()
-        Respuestas("configuracion") = antes
+                                      End Sub, Sub() Forms.Form1.ToolStripButton16.PerformClick())
         If fallo IsNot Nothing Then Throw fallo
     End Sub
 
@@ -37,13 +34,11 @@ Public Class Ventana
 
     <Fact>
     Sub J2_crear_bd_en_modo_web_guarda_sus_ajustes_y_sobre_una_bd_existente_avisa_y_sigue_abierta()
-        Dim antes As Action(Of Form) = Nothing
         Dim sigue_abierta As Boolean
         Valor("DROP DATABASE IF EXISTS DCPR2_web")
         Try
             EnUI(Sub()
-                     antes = Respuestas("CrearBD")
-                     Respuestas("CrearBD") = Sub(f)
+                     Responder("CrearBD", Sub(f)
                                                  With Forms.CrearBD
                                                      .serv.Text = "localhost"
                                                      .pass.Text = "x"
@@ -55,8 +50,7 @@ Public Class Ventana
                                                      .pass_ftp.Text = "clave"
                                                      .Button1.PerformClick()
                                                  End With
-                                             End Sub
-                     Forms.Form1.ToolStripButton19.PerformClick()
+                                             End Sub, Sub() Forms.Form1.ToolStripButton19.PerformClick())
                      Assert.Equal("DCPR2_web", Forms.Form1.DBCon.Database)
                  End Sub)
             Assert.Equal("1.12", Valor("SELECT valor FROM DCPR2_web.CONFIGURACION WHERE id = 4"))
@@ -69,14 +63,12 @@ Public Class Ventana
         Finally
             ' Back to the local DCPR2, which exists: the script fails, the window says so and stays open.
             EnUI(Sub()
-                     Respuestas("CrearBD") = Sub(f)
+                     Responder("CrearBD", Sub(f)
                                                  Forms.CrearBD.CheckBox2.Checked = False
                                                  Forms.CrearBD.Button1.PerformClick()
                                                  sigue_abierta = f.Visible
                                                  f.Close()
-                                             End Sub
-                     Forms.Form1.ToolStripButton19.PerformClick()
-                     Respuestas("CrearBD") = antes
+                                             End Sub, Sub() Forms.Form1.ToolStripButton19.PerformClick())
                      Assert.Equal("DCPR2", Forms.Form1.DBCon.Database)
                  End Sub)
             Valor("DROP DATABASE IF EXISTS DCPR2_web")
@@ -238,12 +230,10 @@ Public Class Ventana
         PonerDedo("bandeja-indice")
         EnUI(Sub()
                  Forms.Form1.MarcarFichajeToolStripMenuItem.PerformClick()
-                 Respuestas("listinci") = Sub(f)
+                 Responder("listinci", Sub(f)
                                               incidencias = Forms.listinci.linci.Items.Count
                                               Forms.listinci.Button2.PerformClick()
-                                          End Sub
-                 Forms.Form1.MarcarIncidenciaToolStripMenuItem.PerformClick()
-                 Respuestas.Remove("listinci")
+                                          End Sub, Sub() Forms.Form1.MarcarIncidenciaToolStripMenuItem.PerformClick())
              End Sub)
         Assert.Equal(1L, Valor("SELECT COUNT(*) FROM fichajes WHERE codusuario = @p0", id))
         Assert.True(incidencias >= 9)
@@ -426,18 +416,15 @@ Public Class Ventana
         EnUI(Sub()
                  ajustes.impresora_facturas = "anterior-j26" ' a printer chosen before
                  Forms.Form1.impre.Text = "anterior-j26"
-                 Respuestas("DialogForm") = Sub(f) pulsar(f, "Cancel")
-                 Forms.Form1.ToolStripButton18.PerformClick()
+                 Responder("DialogForm", Sub(f) pulsar(f, "Cancel"), Sub() Forms.Form1.ToolStripButton18.PerformClick())
                  Assert.Equal("anterior-j26", Forms.Form1.impre.Text)
                  Assert.Equal("anterior-j26", ajustes.impresora_facturas)
-                 Respuestas("DialogForm") = Sub(f)
+                 Responder("DialogForm", Sub(f)
                                                Dim lista = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.OfType(Of ComboBox)()).First()
                                                If lista.Items.Count > 0 Then lista.SelectedIndex = lista.Items.Count - 1
                                                elegida = lista.Text
                                                pulsar(f, "OK")
-                                           End Sub
-                 Forms.Form1.ToolStripButton18.PerformClick()
-                 Respuestas.Remove("DialogForm")
+                                           End Sub, Sub() Forms.Form1.ToolStripButton18.PerformClick())
                  Assert.Equal(elegida, Forms.Form1.impre.Text)
              End Sub)
         Assert.Equal(elegida, ajustes.impresora_facturas)
