@@ -36,7 +36,8 @@ Public Class CrearBD
         guardar_dp("server.dp", My.Settings.servidor)
         guardar_dp("pass.dp", My.Settings.password)
 
-        ' Form1 goes on with the database given here, with the connection text Conexion builds.
+        ' Form1 goes on with the database given here (its upgrade chain names bd), with the connection text Conexion builds.
+        Form1.bd = nombre
         Dim cadena As String = "server=" & serv.Text & ";uid=" & usuario & ";password=" & pass.Text
         Form1.DBCon = New MySqlConnection(cadena & ";database=" & nombre)
         Form1.DBCon2 = New MySqlConnection(cadena & ";database=" & nombre)

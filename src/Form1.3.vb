@@ -649,6 +649,6 @@ Partial Public Class Form1
 
     Public DBCon3 As MySqlConnection
 
-    Dim bd As String
+    Friend bd As String
 #End Region
 End Class

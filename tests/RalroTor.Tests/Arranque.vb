@@ -17,4 +17,76 @@ Public Class Arranque
         Dim cifrado = IO.File.ReadAllLines("c:\infodcpr2\configuracion\server.dp")(0)
         Assert.Equal("localhost", New encriptador().DesEncriptarCadena(cifrado))
     End Sub
+
+    <Fact>
+    Sub J1_los_ajustes_guardados_conservan_los_valores_por_defecto_nunca_asignados()
+        ' What the next start reads back: the mail server keeps its default.
+        EnUI(Sub()
+                 RalroTor.My.MySettings.Default.Save()
+                 RalroTor.My.MySettings.Default.Reload()
+                 Assert.Equal("localhost", RalroTor.My.MySettings.Default.servidor_correo)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub J2_J36_el_primer_arranque_en_modo_web_lleva_a_1_215_la_bd_que_crea_y_guarda_en_ella_la_empresa()
+        ' A new install beside the running one: its own folder, settings as new and new windows (the My.Forms
+        ' default instances), as a new process has; all put back afterwards.
+        Dim ajustes = RalroTor.My.MySettings.Default
+        Dim campos = Forms.GetType().GetFields().Where(Function(c) c.Name.StartsWith("m_")).ToArray()
+        Dim ventanas As Object() = Nothing
+        Dim valores = ajustes.Properties.Cast(Of Configuration.SettingsProperty)().ToDictionary(Function(p) p.Name, Function(p) ajustes(p.Name))
+        Dim carpeta_antes = Environment.CurrentDirectory
+        Valor("DROP DATABASE IF EXISTS fichweb")
+        Try
+            EnUI(Sub()
+                     ventanas = campos.Select(Function(c) c.GetValue(Forms)).ToArray()
+                     For Each c In campos
+                         c.SetValue(Forms, Nothing)
+                     Next
+                     Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(Carpeta, "web-" & Guid.NewGuid().ToString("N"))).FullName
+                     AjustesNuevos()
+                     Responder("CrearBD", Sub(f)
+                                                 With Forms.CrearBD
+                                                     .serv.Text = "localhost"
+                                                     .pass.Text = "x"
+                                                     .CheckBox2.Checked = True
+                                                     .usu.Text = "root"
+                                                     .bd.Text = "fichweb"
+                                                     .rut_ftp.Text = "ftp://localhost/"
+                                                     .usu_ftp.Text = "ralrotor"
+                                                     .pass_ftp.Text = "ralrotor"
+                                                     .Button1.PerformClick()
+                                                 End With
+                                             End Sub,
+                               Sub() Responder("configuracion", Sub(f)
+                                                                    With Forms.configuracion
+                                                                        .nempresa.Text = "Talleres Web"
+                                                                        .nif.Text = "B36363636"
+                                                                        .direccion.Text = "Calle Mayor 36"
+                                                                        .ciudad.Text = "Soria"
+                                                                        .telefono.Text = "975000036"
+                                                                        .email.Text = "web@example.com"
+                                                                        .Button6.PerformClick()
+                                                                        .Button1.PerformClick()
+                                                                    End With
+                                                                End Sub, Sub() Forms.Form1.Show()))
+                 End Sub)
+            Assert.Equal("1.215", Valor("SELECT valor FROM fichweb.CONFIGURACION WHERE id = 4"))
+            Assert.Equal("Talleres Web", Valor("SELECT empresa FROM fichweb.empresa WHERE id = 1"))
+        Finally
+            EnUI(Sub()
+                     For i = 0 To campos.Length - 1
+                         Dim nueva = TryCast(campos(i).GetValue(Forms), Form)
+                         If nueva IsNot Nothing AndAlso nueva IsNot ventanas(i) Then nueva.Dispose()
+                         campos(i).SetValue(Forms, ventanas(i))
+                     Next
+                     For Each v In valores
+                         If Not Equals(ajustes(v.Key), v.Value) Then ajustes(v.Key) = v.Value
+                     Next
+                     Environment.CurrentDirectory = carpeta_antes
+                 End Sub)
+            Valor("DROP DATABASE IF EXISTS fichweb")
+        End Try
+    End Sub
 End Class

@@ -80,12 +80,7 @@ Public Module Programa
         hilo.Start()
         listo.WaitOne()
         marshal.Invoke(Sub()
-                           Dim ajustes = RalroTor.My.MySettings.Default
-                           ' The settings start as a new install's, whatever an earlier run saved.
-                           For Each p As Configuration.SettingsProperty In ajustes.Properties
-                               If p.PropertyType Is GetType(String) Then ajustes(p.Name) = CStr(p.DefaultValue)
-                           Next
-                           ajustes.noenviarnada = "1"
+                           AjustesNuevos()
                            Respuestas("MessageBox") = Sub(f) f.Close()
                            Respuestas("CrearBD") = Sub(f)
                                                        Forms.CrearBD.serv.Text = "localhost"
@@ -96,6 +91,16 @@ Public Module Programa
                            Respuestas("configuracion") = Sub(f) Forms.configuracion.Button1.PerformClick()
                            Forms.Form1.Show()
                        End Sub)
+    End Sub
+
+    ''' <summary>The settings as a new install's, whatever an earlier run saved, and nothing sent to the maker.</summary>
+    Public Sub AjustesNuevos()
+        Dim ajustes = RalroTor.My.MySettings.Default
+        For Each p As Configuration.SettingsProperty In ajustes.Properties
+            ' One that holds its default is left unassigned, as on a user's start.
+            If p.PropertyType Is GetType(String) AndAlso CStr(ajustes(p.Name)) <> CStr(p.DefaultValue) Then ajustes(p.Name) = CStr(p.DefaultValue)
+        Next
+        ajustes.noenviarnada = "1"
     End Sub
 
     ''' <summary>Answers the modal windows shown while the UI thread waits in one of them.</summary>
