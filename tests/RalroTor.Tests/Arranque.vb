@@ -46,19 +46,7 @@ Public Class Arranque
                      Next
                      Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(Carpeta, "web-" & Guid.NewGuid().ToString("N"))).FullName
                      AjustesNuevos()
-                     Responder("CrearBD", Sub(f)
-                                                 With Forms.CrearBD
-                                                     .serv.Text = "localhost"
-                                                     .pass.Text = "x"
-                                                     .CheckBox2.Checked = True
-                                                     .usu.Text = "root"
-                                                     .bd.Text = "fichweb"
-                                                     .rut_ftp.Text = "ftp://localhost/"
-                                                     .usu_ftp.Text = "ralrotor"
-                                                     .pass_ftp.Text = "ralrotor"
-                                                     .Button1.PerformClick()
-                                                 End With
-                                             End Sub,
+                     Responder("CrearBD", Sub(f) CrearBDWeb("fichweb", "ralrotor", "ralrotor"),
                                Sub() Responder("configuracion", Sub(f)
                                                                     With Forms.configuracion
                                                                         .nempresa.Text = "Talleres Web"

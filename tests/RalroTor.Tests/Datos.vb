@@ -38,6 +38,21 @@ Public Module Datos
         Return CInt(Valor("SELECT MAX(id) FROM USUARIOS WHERE nombre = @p0", nombre))
     End Function
 
+    ''' <summary>Answers "Crear BD" for a web-mode database on this machine, with the print store on its FTP server.</summary>
+    Public Sub CrearBDWeb(ByVal bd As String, ByVal usuario_ftp As String, ByVal clave_ftp As String)
+        With Forms.CrearBD
+            .serv.Text = "localhost"
+            .pass.Text = "x"
+            .CheckBox2.Checked = True
+            .usu.Text = "root"
+            .bd.Text = bd
+            .rut_ftp.Text = "ftp://localhost/"
+            .usu_ftp.Text = usuario_ftp
+            .pass_ftp.Text = clave_ftp
+            .Button1.PerformClick()
+        End With
+    End Sub
+
     ''' <summary>Types the file name into the open-file dialog and presses Open.</summary>
     Public Sub ElegirArchivo(ByVal dialogo As FileDialog, ByVal ruta As String)
         Dim campo = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialogo)

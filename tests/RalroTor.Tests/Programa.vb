@@ -62,6 +62,10 @@ Public Module Programa
         If IO.Directory.Exists(Carpeta) Then IO.Directory.Delete(Carpeta, True)
         IO.Directory.CreateDirectory(Carpeta)
         Environment.CurrentDirectory = Carpeta
+        ' Mono's file dialogs open in the folder they last showed: one with no image, as on Open a dialog can
+        ' deadlock with the thread that makes its thumbnails.
+        Dim sin_imagenes = IO.Directory.CreateDirectory(IO.Path.Combine(Carpeta, "sin_imagenes")).FullName
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", sin_imagenes})
         Using con As New MySqlConnection("server=localhost;uid=root;password=x")
             con.Open()
             Call New MySqlCommand("DROP DATABASE IF EXISTS DCPR2", con).ExecuteNonQuery()

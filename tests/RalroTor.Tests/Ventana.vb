@@ -38,19 +38,7 @@ Public Class Ventana
         Valor("DROP DATABASE IF EXISTS DCPR2_web")
         Try
             EnUI(Sub()
-                     Responder("CrearBD", Sub(f)
-                                                 With Forms.CrearBD
-                                                     .serv.Text = "localhost"
-                                                     .pass.Text = "x"
-                                                     .CheckBox2.Checked = True
-                                                     .usu.Text = "root"
-                                                     .bd.Text = "DCPR2_web"
-                                                     .rut_ftp.Text = "ftp://localhost/"
-                                                     .usu_ftp.Text = "huellas"
-                                                     .pass_ftp.Text = "clave"
-                                                     .Button1.PerformClick()
-                                                 End With
-                                             End Sub, Sub() Forms.Form1.ToolStripButton19.PerformClick())
+                     Responder("CrearBD", Sub(f) CrearBDWeb("DCPR2_web", "huellas", "clave"), Sub() Forms.Form1.ToolStripButton19.PerformClick())
                      Assert.Equal("DCPR2_web", Forms.Form1.DBCon.Database)
                  End Sub)
             Assert.Equal("1.12", Valor("SELECT valor FROM DCPR2_web.CONFIGURACION WHERE id = 4"))
