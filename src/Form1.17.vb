@@ -370,9 +370,9 @@ Partial Public Class Form1
                 DataAdapter.Fill(DataSet)
                 .DataGrid1.DataSource = DataSet.Tables(0).DefaultView
                 ' Column 7 is huella_tomada, the eighth field of the SELECT counting from zero. It
-                ' is shrunk to width 1 rather than removed so its value can still be read for the
+                ' is shrunk to its minimum width rather than removed so its value can still be read for the
                 ' row colouring. Adding or reordering fields before it moves this index.
-                .DataGrid1.Columns(7).Width = 1 'ocultamos la columna huella_tomada
+                .DataGrid1.Columns(7).Width = .DataGrid1.Columns(7).MinimumWidth 'ocultamos la columna huella_tomada
                 ' Colouring runs only when opcion2 is "1". Otherwise the rows keep the grid's
                 ' default style.
                 If opcion2 = "1" Then
@@ -462,7 +462,7 @@ Partial Public Class Form1
             Try
                 DataAdapter.Fill(DataSet)
                 .DataGrid1.DataSource = DataSet.Tables(0).DefaultView
-                .DataGrid1.Columns(7).Width = 1 'ocultamos la columna huella_tomada
+                .DataGrid1.Columns(7).Width = .DataGrid1.Columns(7).MinimumWidth 'ocultamos la columna huella_tomada
                 If opcion2 = "1" Then
                     Dim c As Integer
                     c = .DataGrid1.RowCount - 1
@@ -545,7 +545,7 @@ Partial Public Class Form1
                 DataAdapter.Fill(DataSet)
                 .DataGrid1.DataSource = DataSet.Tables(0).DefaultView
                 ' The extra fields come after huella_tomada, so index 7 still holds it.
-                .DataGrid1.Columns(7).Width = 1 'ocultamos la columna huella_tomada
+                .DataGrid1.Columns(7).Width = .DataGrid1.Columns(7).MinimumWidth 'ocultamos la columna huella_tomada
                 If opcion2 = "1" Then
                     Dim c As Integer
                     c = .DataGrid1.RowCount - 1

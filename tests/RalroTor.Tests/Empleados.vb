@@ -75,7 +75,8 @@ Public Class Empleados
     <Fact>
     Sub J18_listado_busca_por_nombre_y_abre_el_empleado()
         Dim id = AltaEmpleado("Fermin18", "1801")
-        Dim filas As New List(Of String), nombre = "", tarjeta = ""
+        Dim conhuella = AltaEmpleado("Gema18", "1802", "gema18-indice")
+        Dim filas As New List(Of String), nombre = "", tarjeta = "", colores As New Dictionary(Of Integer, Color), errores = 0
         EnUI(Sub()
                  Respuestas("listusu") = Sub(l)
                                              nombre = Forms.listusu.nombre.Text
@@ -87,10 +88,22 @@ Public Class Empleados
                                 u.Button1.PerformClick()
                                 filas.AddRange(From r As DataGridViewRow In u.DataGrid1.Rows Select CStr(r.Cells(0).Value))
                                 AbrirFila(u, 0)
+                                ' Rows without a print in red, the others white, with no error in the log.
+                                Dim antes = Forms.Form1.ListBox1.Items.Count
+                                u.CheckBox1.Checked = True
+                                u.TextBox1.Text = ""
+                                u.Button1.PerformClick()
+                                For Each r As DataGridViewRow In u.DataGrid1.Rows
+                                    colores(CInt(r.Cells(0).Value)) = r.DefaultCellStyle.BackColor
+                                Next
+                                errores = Forms.Form1.ListBox1.Items.Cast(Of String).Skip(antes).Count(Function(l) l.StartsWith("Error"))
                             End Sub)
                  Respuestas.Remove("listusu")
              End Sub)
         Assert.Equal({CStr(id)}, filas)
+        Assert.Equal(Color.Red, colores(id))
+        Assert.Equal(Color.White, colores(conhuella))
+        Assert.Equal(0, errores)
         Assert.Equal("Fermin18", nombre)
         Assert.Equal("1801", tarjeta)
     End Sub
