@@ -115,7 +115,7 @@ Partial Public Class Form1
             End If
 
         Catch
-
+            ListBox1.Items.Add("Error " & Err.Description)
         End Try
 
         ActInfoDB()
@@ -213,8 +213,9 @@ Partial Public Class Form1
                 Exit Function
             End Try
 
-            ' If several rows match, the last one's name wins. If none match, textcompro2 keeps
-            ' whatever name it showed before, because only textcompro is cleared on entry.
+            ' If several rows match, the last one's name wins. If none match, textcompro2 is
+            ' left empty.
+            textcompro2.Text = ""
             Do While DBReader.Read()
                 textcompro2.Text = DBReader.Item("Nombre") & " " & DBReader.Item("Apellidos")
             Loop

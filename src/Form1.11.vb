@@ -12,9 +12,9 @@ Partial Public Class Form1
     ''' <summary>
     ''' Every list gets a placeholder at index 0 and then one "id - descripcion" line per row of
     ''' DEPARTAMENTOS, read in the order the query returns them. Guardaralta and
-    ''' llenarseccionesalta2 use departamentoALTA.SelectedIndex as the department number. The list
-    ''' position matches the row id only while the placeholder stays first and the rows come back as
-    ''' ids 1, 2, 3 and so on.
+    ''' llenarseccionesalta2 take the department number from the id before the first space. Where a
+    ''' list position is used instead, it matches the row id only while the placeholder stays first
+    ''' and the rows come back as ids 1, 2, 3 and so on.
     ''' </summary>
     Public Sub llenardepartamentos()
 
@@ -180,8 +180,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The department, section and schedule are saved as list positions, not as the ids shown in
-    ''' the item text.
+    ''' The department, section and schedule are saved as the ids shown in the item text.
     ''' </summary>
     Public Sub Guardaralta(ByVal ID As Integer, ByVal nombre As String)
         Dim aliptac As String
@@ -226,9 +225,9 @@ Partial Public Class Form1
             SQL1.Parameters.AddWithValue("?anacimiento", .ANACIMIENTOALTA.Text)
             SQL1.Parameters.AddWithValue("?cargo", .CARGOALTA.Text)
             SQL1.Parameters.AddWithValue("?infoextra", .INFOEXTRAALTA.Text)
-            SQL1.Parameters.AddWithValue("?departamento", CStr(.departamentoALTA.SelectedIndex))
-            SQL1.Parameters.AddWithValue("?seccion", CStr(.seccionalta.SelectedIndex))
-            SQL1.Parameters.AddWithValue("?horario", CStr(.horarioALTA.SelectedIndex))
+            SQL1.Parameters.AddWithValue("?departamento", Split(CStr(.departamentoALTA.SelectedItem), " ")(0))
+            SQL1.Parameters.AddWithValue("?seccion", Split(CStr(.seccionalta.SelectedItem), " ")(0))
+            SQL1.Parameters.AddWithValue("?horario", CStr(.horarioALTA.SelectedItem))
             SQL1.Parameters.AddWithValue("?activo", aliptac)
             SQL1.Parameters.AddWithValue("?userfir", .HUELLA_FIR & "")
         End With
@@ -293,8 +292,8 @@ Partial Public Class Form1
 
     End Function
     ''' <summary>
-    ''' Items here are section names without an id prefix, so seccionalta.SelectedIndex is again a
-    ''' list position. The query uses the department list position as ndepartamento.
+    ''' Items here are "id - seccion", as in the listing screens. The query uses the id of the chosen
+    ''' department as ndepartamento.
     ''' </summary>
     Public Sub llenarseccionesalta2()
         altausuario.seccionalta.Items.Clear()
@@ -321,7 +320,8 @@ Partial Public Class Form1
 
         Dim SQL1 As MySqlCommand = New MySqlCommand
         SQL1.Connection = DBCon
-        SQL1.CommandText = "SELECT * FROM secciones where ndepartamento = " & altausuario.departamentoALTA.SelectedIndex
+        SQL1.CommandText = "SELECT * FROM secciones where ndepartamento = ?id"
+        SQL1.Parameters.AddWithValue("?id", Split(CStr(altausuario.departamentoALTA.SelectedItem), " ")(0))
 
         SQL1.CommandType = CommandType.Text
         Dim Reader As IDataReader
@@ -335,7 +335,7 @@ Partial Public Class Form1
         End Try
 
         While Reader.Read()
-            altausuario.seccionalta.Items.Add(Reader("seccion"))
+            altausuario.seccionalta.Items.Add(Reader("id") & " - " & Reader("seccion"))
         End While
 
         Reader = Nothing
@@ -473,8 +473,9 @@ Partial Public Class Form1
         Dim i As Integer
     End Sub
     ''' <summary>
-    ''' Schedules are listed by id only. horarioALTA.SelectedIndex equals the schedule id only if
-    ''' Horarios returns ids 1, 2, 3 in order after the placeholder.
+    ''' Schedules are listed by id only; Guardaralta saves the chosen item itself. In listusu and
+    ''' Importar_desde_excel the position equals the schedule id only if Horarios returns ids 1, 2, 3
+    ''' in order after the placeholder.
     ''' </summary>
     Public Sub llenarnumhorariosalta()
         altausuario.horarioALTA.Items.Clear()

@@ -108,10 +108,10 @@ Partial Public Class Form1
         DBCon.Open()
 
         DbCmd.Connection = DBCon
-        ' ndepartamento is matched against the list position of the chosen department, not a
-        ' stored code. nuevaseccion saves that same position, so the list order must stay the same
-        ' between saving and filtering.
-        DbCmd.CommandText = "SELECT * FROM secciones where ndepartamento = " & secciones.depsec.SelectedIndex
+        ' ndepartamento is matched against the id of the chosen department, the text before the
+        ' first space, which nuevaseccion saves too.
+        DbCmd.CommandText = "SELECT * FROM secciones where ndepartamento = @ndepartamento"
+        DbCmd.Parameters.AddWithValue("@ndepartamento", Split(CStr(secciones.depsec.SelectedItem), " ")(0))
         DbCmd.CommandType = CommandType.Text
         DbCmd.Connection = DBCon
         Dim DbAdp As New MySqlDataAdapter(DbCmd)
@@ -201,8 +201,8 @@ Partial Public Class Form1
         DBCon.Open()
         Dim cmd1 As MySqlCommand = New MySqlCommand()
         cmd1.CommandText = "INSERT INTO secciones (ndepartamento, seccion) values(@ndepartamento, @seccion)"
-        ' The list position is stored as the department, the same value showgrid3 filters on.
-        cmd1.Parameters.AddWithValue("@ndepartamento", secciones.depsec.SelectedIndex.ToString())
+        ' The department id is stored, the same value showgrid3 filters on.
+        cmd1.Parameters.AddWithValue("@ndepartamento", Split(CStr(secciones.depsec.SelectedItem), " ")(0))
         cmd1.Parameters.AddWithValue("@seccion", secciones.descseccion.Text)
         cmd1.CommandType = CommandType.Text
         cmd1.Connection = DBCon
@@ -220,7 +220,7 @@ Partial Public Class Form1
         Dim cmd1 As MySqlCommand = New MySqlCommand()
         cmd1.CommandText = "update secciones set seccion= @seccion, ndepartamento= @ndepartamento Where ID = @id"
         cmd1.Parameters.AddWithValue("@seccion", secciones.descseccionn.Text)
-        cmd1.Parameters.AddWithValue("@ndepartamento", secciones.depsecn.SelectedIndex.ToString())
+        cmd1.Parameters.AddWithValue("@ndepartamento", Split(CStr(secciones.depsecn.SelectedItem), " ")(0))
         cmd1.Parameters.AddWithValue("@id", secciones.codseccionn.Text)
         cmd1.CommandType = CommandType.Text
         cmd1.Connection = DBCon

@@ -66,12 +66,12 @@ Partial Public Class Form1
             horas = "-" & Str(120 + (DateDiff("s", dFin, dInicio) \ 3600 Mod 24)) & ":"
             horas_tiempo = Str(120 + (DateDiff("s", dFin, dInicio) \ 3600 Mod 24))
             neg = True
-        ElseIf Len(Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", "")) = 2 Then
-            horas = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", "") & ":"
-            horas_tiempo = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", "")
-        ElseIf Mid(Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", ""), 1, 1) = "-" Then
-            horas = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", "") & ":"
-            horas_tiempo = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", "")
+        ElseIf Len(Replace(Str((DateDiff("s", dInicio, dFin) \ 3600)), " ", "")) >= 2 Then
+            horas = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600)), " ", "") & ":"
+            horas_tiempo = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600)), " ", "")
+        ElseIf Mid(Replace(Str((DateDiff("s", dInicio, dFin) \ 3600)), " ", ""), 1, 1) = "-" Then
+            horas = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600)), " ", "") & ":"
+            horas_tiempo = Replace(Str((DateDiff("s", dInicio, dFin) \ 3600)), " ", "")
 
         Else
             horas = "0" & Replace(Str((DateDiff("s", dInicio, dFin) \ 3600 Mod 24)), " ", "") & ":"
@@ -164,7 +164,7 @@ Partial Public Class Form1
         If neg = True Then
             horas = "-" & horas
         End If
-        Return horas
+        Return Replace(horas, " ", "")
 
     End Function
 

@@ -22,7 +22,7 @@ Partial Public Class Form1
         If Int(di > 0) Then
             ' Each whole day adds 24 hours to the hour remainder. \ binds tighter than Mod, so
             ' di=1 and 90000 s give 24 + (25 Mod 24) = 25.
-            sTiempo = Str(24 * CDbl(di) + DateDiff("s", dInicio, dFin) \ 3600 Mod 24) & ":"
+            sTiempo = Replace(Str(24 * CDbl(di) + DateDiff("s", dInicio, dFin) \ 3600 Mod 24), " ", "") & ":"
             horas_tiempo = Str(24 * CDbl(di) + DateDiff("s", dInicio, dFin) \ 3600 Mod 24)
 
         ElseIf Int(di < 0) Then
@@ -69,8 +69,9 @@ Partial Public Class Form1
         End If
 
         ' Minutes and seconds of a negative span each carry their own minus sign. All of them are
-        ' removed and one is put at the front, so "-1:-30:-15" becomes "-1:30:15".
-        If Mid(sTiempo, 1, 1) = "-" Then
+        ' removed and one is put at the front, so "-1:-30:-15" becomes "-1:30:15" and "00:-30:00"
+        ' becomes "-00:30:00".
+        If InStr(sTiempo, "-") > 0 Then
             sTiempo = Replace(sTiempo, "-", "")
             sTiempo = "-" & sTiempo
         End If

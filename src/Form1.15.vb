@@ -116,7 +116,7 @@ Partial Public Class Form1
             DBCon2.Close()
             DBCon.Close()
 
-            Dim dia2 As Date = Format(Now.Date, "dd/MM/yyyy")
+            Dim dia2 As Date = Now.Date
             ' dia is 1 to 7 from Monday (1) to Sunday (7), and each value picks its own five schedule
             ' columns. If several schedule rows match, the last one read wins.
             dia = Weekday(dia2, FirstDayOfWeek.Monday)
@@ -194,6 +194,9 @@ Partial Public Class Form1
             DBCon.Close()
 
 
+            ' A punch outside both shifts stores no retraso or anticipo.
+            retraso = "00:00"
+            anticipo = "00:00"
             Select Case Estado
 
                 Case "Entrada" 'aqui se mira cuanto falta y se calcula para ver si hay retraso
@@ -214,8 +217,8 @@ Partial Public Class Form1
                             anticipo = tiempo
                         End If
                     Else 'estamos en la 2ª tanda
-                        ' After sal2 no branch assigns retraso or anticipo. They are not local, so
-                        ' the row inserted below carries whatever values they already hold.
+                        ' After sal2 no branch assigns retraso or anticipo, so the row inserted
+                        ' below keeps the "00:00" set above.
                         If hor2 < sal2 Then
                             If hor2 > ent2 Then 'llega tarde
                                 refer = ent2
@@ -251,8 +254,8 @@ Partial Public Class Form1
                         End If
                     Else   'estamos en la 2ª tanda
                         ' The comparison is strict, so an exit at exactly ent2 falls to the
-                        ' out-of-schedule case and retraso and anticipo keep their previous
-                        ' values.
+                        ' out-of-schedule case and retraso and anticipo keep the "00:00" set
+                        ' above.
                         If hor2 > ent2 Then
                             If hor2 < sal2 Then 'sale pronto
                                 refer = sal2

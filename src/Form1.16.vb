@@ -55,24 +55,21 @@ Partial Public Class Form1
                 .cod.Text = dr("id")
                 .nombre.Text = dr("nombre")
 
-                ' A null APELLIDOS cannot go into Text and throws. It is caught, so the box keeps
-                ' its earlier text.
+                ' Appending "" shows a null column as an empty box, not the previous user's text.
                 Try
-                    .apellidos.Text = dr("APELLIDOS")
+                    .apellidos.Text = dr("APELLIDOS") & ""
                 Catch
                 End Try
-                ' Unlike apellidos and n_tarjeta, a null in any of these columns is not caught and
-                ' ends the load with an exception.
-                .telefono.Text = dr("telefono")
-                .email.Text = dr("email")
-                .falta.Text = dr("fechaalta")
-                .cargo.Text = dr("CARGO")
-                .anacimiento.Text = dr("ANACIMIENTO")
-                .infoextra.Text = dr("INFOEXTRA")
+                .telefono.Text = dr("telefono") & ""
+                .email.Text = dr("email") & ""
+                .falta.Text = dr("fechaalta") & ""
+                .cargo.Text = dr("CARGO") & ""
+                .anacimiento.Text = dr("ANACIMIENTO") & ""
+                .infoextra.Text = dr("INFOEXTRA") & ""
 
                 Try
 
-                    .n_tarjeta.Text = dr("n_tarjeta")
+                    .n_tarjeta.Text = dr("n_tarjeta") & ""
                 Catch ex As Exception
 
                 End Try

@@ -44,7 +44,7 @@ Partial Public Class Form1
             sqlQuery.Parameters.AddWithValue("@fecha1", .fechalistados1.Text)
             sqlQuery.Parameters.AddWithValue("@fecha2", .fechalistados2.Text)
             'primero sacamos los valores del combo box del departamento
-            idlog = Len(listfich.departamento.SelectedItem.ToString())
+            idlog = Len(listfich.departamento.SelectedItem & "")
             For invlog = 1 To idlog
                 resulttxt = Mid(listfich.departamento.SelectedItem.ToString(), invlog, 1)
                 If resulttxt = " " Then
@@ -54,7 +54,7 @@ Partial Public Class Form1
                 End If
             Next invlog
             'ahora Sacamos la seccion
-            idlog = Len(listfich.seccion.SelectedItem.ToString())
+            idlog = Len(listfich.seccion.SelectedItem & "")
             For invlog = 1 To idlog
                 resulttxt = Mid(listfich.seccion.SelectedItem.ToString(), invlog, 1)
                 If resulttxt = " " Then
@@ -314,10 +314,11 @@ Partial Public Class Form1
                 .cod.Text = reader!id
                 .nombre.Text = reader!nombre
                 ' If APELLIDOS cannot be read as text, for example a NULL, the error is ignored
-                ' and the box keeps its previous text.
+                ' and the box is left empty.
                 Try
                     .apellidos.Text = reader!APELLIDOS
                 Catch ex As Exception
+                    .apellidos.Text = ""
                 End Try
                 .telefono.Text = reader!telefono
                 .email.Text = reader!email
@@ -325,13 +326,12 @@ Partial Public Class Form1
                 .CARGO.Text = reader!CARGO
                 .ANACIMIENTO.Text = reader!ANACIMIENTO
                 .INFOEXTRA.Text = reader!INFOEXTRA
-                ' SelectedIndex is taken straight from the stored HORARIO, DEPARTAMENTO and
-                ' seccion numbers, so each combo's item order must match those numbers. For
-                ' seccion this relies on llenarseccioneslistado putting its placeholder at index
-                ' 0.
-                .horario.SelectedIndex = reader!HORARIO
-                .departamento.SelectedIndex = reader!DEPARTAMENTO
-                .seccion.SelectedIndex = reader!seccion
+                ' Each combo selects the item that starts with the stored HORARIO, DEPARTAMENTO
+                ' and seccion number. For seccion this relies on llenarseccioneslistado's
+                ' placeholder starting with "0 - ".
+                .horario.SelectedIndex = .horario.FindStringExact(reader!HORARIO)
+                .departamento.SelectedIndex = .departamento.FindString(reader!DEPARTAMENTO & " - ")
+                .seccion.SelectedIndex = .seccion.FindString(reader!seccion & " - ")
                 t = reader!activo
                 ' Only activo = 1 ticks the box. Any other number leaves it unticked.
                 If t = 1 Then

@@ -39,11 +39,11 @@ Partial Public Class Form1
             cmd2.Parameters.AddWithValue("@telefono", .telefono.Text)
             cmd2.Parameters.AddWithValue("@cargo", .CARGO.Text)
             cmd2.Parameters.AddWithValue("@infoextra", .INFOEXTRA.Text)
-            ' Department, section and schedule are stored as list positions written as text, e.g.
-            ' the third item becomes "2". With nothing selected the value is "-1".
-            cmd2.Parameters.AddWithValue("@departamento", CStr(.departamento.SelectedIndex))
-            cmd2.Parameters.AddWithValue("@seccion", CStr(.seccion.SelectedIndex))
-            cmd2.Parameters.AddWithValue("@horario", CStr(.horario.SelectedIndex))
+            ' Department, section and schedule are stored as the ids their items start with, e.g.
+            ' "3 - Almacen" becomes "3". With nothing selected the value is "0".
+            cmd2.Parameters.AddWithValue("@departamento", CStr(Val(.departamento.SelectedItem & "")))
+            cmd2.Parameters.AddWithValue("@seccion", CStr(Val(.seccion.SelectedItem & "")))
+            cmd2.Parameters.AddWithValue("@horario", CStr(Val(.horario.SelectedItem & "")))
             cmd2.Parameters.AddWithValue("@activo", CStr(activo))
             cmd2.Parameters.AddWithValue("@ID", .cod.Text)
             cmd2.CommandType = CommandType.Text

@@ -17,6 +17,7 @@ Partial Public Class Form1
         Dim resultado As Date
         Dim resultado_str As String
         Dim tiempo As Date
+        Dim tiempo_total As Date
         Dim suma As Date
         Dim sumahora As Date
         Dim extra_minutos As Integer
@@ -120,7 +121,7 @@ Partial Public Class Form1
         ' text produced by CStr or taken from the form. Rows get their id in insert order, so each
         ' employee's day rows come before that employee's total row. The CREATE and ALTER
         ' statements are not inside a Try, so a failure here ends the sub.
-        CreateTable = "CREATE TABLE `" & tabla & "` (  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+        CreateTable = "CREATE TABLE `" & tabla & "` (  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
         b = New MySqlCommand()
         b.CommandText = CreateTable
         b.CommandType = CommandType.Text
@@ -213,14 +214,15 @@ Partial Public Class Form1
             Dim fecha_actual As Date = fichemp.fechalistadosemp1.Text
             ' nomusu2 is only the starting name for the rows. Every fichajes row read replaces it
             ' with that row's usuaRIO column.
-            nomusu2 = Mid(fichemp.usuariosempa.SelectedItem.ToString, i99, lona - i99)
+            nomusu2 = Mid(fichemp.usuariosempa.SelectedItem.ToString, i99 + 3)
             ' The loop makes one pass per calendar day, with both ends included. The form texts
             ' convert to Date through the current culture. fecha_actual2 writes the day as
             ' "yyyy-MM-dd" to match fichajes.fecha.
             While fecha_actual <= fichemp.fechalistadosemp2.Text
-                ' hora_entrada, hora_salida and resultado restart at 00:00 each day. If both times
-                ' are still 00:00 after the read loop, the day had no clocking. A day clocked in
-                ' and out at exactly 00:00 also gets the blank row.
+                ' hora_entrada, hora_salida and resultado restart at 00:00 each day. If hora_salida
+                ' is still 00:00 after the read loop, the day had no clocking or no Salida, and it
+                ' gets a row with its Entrada, if any. A day clocked out at exactly 00:00 also gets
+                ' this row.
                 Dim fecha_actual2 As String = Format(fecha_actual, "yyyy-MM-dd")
                 hora_entrada = "00:00"
                 hora_salida = "00:00"
@@ -231,10 +233,10 @@ Partial Public Class Form1
                 End If
                 DBCon.Open()
                 cmdft.Connection = DBCon
-                ' This query has no ORDER BY, unlike the department, section and all-staff
-                ' queries. Each Salida is measured from the last Entrada read, so the pair matches
-                ' only when the Entrada row comes first.
-                cmdft.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha = @fecha)"
+                ' Rows are ordered by time, as in the other queries. Each Salida is measured
+                ' from the last Entrada read, so the pair matches only when the Entrada row
+                ' comes first.
+                cmdft.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha = @fecha) order by Fecha ASC, TIME(Hora) ASC"
                 cmdft.Parameters.AddWithValue("@codusuario", nomusu)
                 cmdft.Parameters.AddWithValue("@fecha", fecha_actual2)
 
@@ -249,26 +251,24 @@ Partial Public Class Form1
                     Exit Sub
                 End Try
                 ' Only Salida rows write a row. An Entrada only sets hora_entrada and nuevafecha
-                ' and waits for the next Salida. A day with an Entrada and no Salida writes
-                ' nothing at all, because hora_entrada is no longer 00:00 and the blank-day test
-                ' below fails too. nuevafecha is not reset between days, so a Salida with no
-                ' Entrada that day is measured from the last Entrada seen earlier.
+                ' and waits for the next Salida. A day with an Entrada and no Salida gets its row
+                ' from the blank-day test below. nuevafecha is not reset between days, so a
+                ' Salida with no Entrada that day is measured from the last Entrada seen earlier.
                 While reader1.Read
                     nomusu2 = reader1.Item("usuaRIO")
                     es = reader1.Item("ES")
                     fechasinhora = reader1.Item("fecha")
                     ' retraso and anticipo may be NULL. Converting NULL to Date throws, and the
-                    ' empty Catch then keeps the value read from the previous row, which is added
-                    ' again below.
+                    ' Catch then counts it as no time.
                     Try
                         hora_retraso = reader1.Item("retraso")
                     Catch
-
+                        hora_retraso = Nothing
                     End Try
                     Try
                         hora_anticipo = reader1.Item("anticipo")
                     Catch
-
+                        hora_anticipo = Nothing
                     End Try
 
                     ' Every row adds its own retraso to suma and its own anticipo to sumahora
@@ -302,7 +302,7 @@ Partial Public Class Form1
                     Else
                         hora_salida = reader1.Item("hora")
                         fecha_string2 = reader1.Item("fecha")
-                        fecha_string2 = Format(fecha_string2, "yyyy-MM-dd")
+                        fecha_string2 = Format(CDate(fecha_string2), "yyyy-MM-dd")
                         nuevahora = reader1.Item("fecha") & " " & reader1.Item("hora")
                         Try
                             ' horas_tiempo, minutos_tiempo and segundos_tiempo are zeroed before
@@ -387,7 +387,7 @@ Partial Public Class Form1
                 reader1 = Nothing
                 DBCon.Close()
                 'Esto cuando los dos usuarios tengen la misma hora de entrada y salida y por lo tanto no se hace el insert
-                If hora_entrada = "00:00" And hora_salida = "00:00" Then
+                If hora_salida = "00:00" Then
                     'Hay que hacer el insert con la misma hora porque el usuario no fichó
                     If Not DBCon2 Is Nothing Then
                         DBCon2.Close()
@@ -412,6 +412,7 @@ Partial Public Class Form1
                 End If
                 fecha_actual = fecha_actual.AddDays(1)
             End While
+            tiempo_total = tiempo_total.Add(tiempo - Date.MinValue)
 
 
             'Cuando reader esta sin datos hay que hacer el INSERT
@@ -423,12 +424,11 @@ Partial Public Class Form1
             hora_ano_m = "0"
             resultado3_m = "0"
             ' This turns the Date total into "H:MM:SS" text with hours running past 24. tiempo
-            ' starts at the year-1 date at midnight, so Day - 1 counts whole days. Example:
-            ' 0001-01-03 05:07:09 gives 24*2 + 5 = 53 and is shown as "53:07:09". Day only counts
-            ' through January, so the hour count holds for totals under 31 days. A one-digit hour,
-            ' minute or second gets a leading zero.
-            If tiempo.Day > 1 Then
-                hora_ano = 24 * (tiempo.Day - 1)
+            ' starts at the year-1 date at midnight, so the time since that date counts whole
+            ' days. Example: 0001-01-03 05:07:09 gives 24*2 + 5 = 53 and is shown as "53:07:09".
+            ' A one-digit hour, minute or second gets a leading zero.
+            If (tiempo - Date.MinValue).Days > 0 Then
+                hora_ano = 24 * (tiempo - Date.MinValue).Days
             End If
             hora_ano = Int(hora_ano) + tiempo.Hour
 
@@ -612,15 +612,15 @@ Partial Public Class Form1
                 ListBox1.Items.Add("Error " & Err.Description)
                 Exit Sub
             End Try
+            ' suma and sumahora run over every employee, and tiempo restarts for each one. The
+            ' "00:00:00" strings convert to the year-1 date at midnight, which is the base the
+            ' hour formatting relies on.
+            suma = "00:00:00"
+            sumahora = "00:00:00"
             While datReader2.Read()
                 codusu = datReader2.Item("id")
 
                 nomusu2 = datReader2.Item("nombre") & " " & datReader2.Item("apellidos")
-                ' suma, sumahora and tiempo restart for each employee. The "00:00:00" strings
-                ' convert to the year-1 date at midnight, which is the base the hour formatting
-                ' relies on.
-                suma = "00:00:00"
-                sumahora = "00:00:00"
                 tiempo = "00:00:00"
 
                 ' cmdf is reused for every day, so Parameters.Clear is needed before the values
@@ -641,7 +641,7 @@ Partial Public Class Form1
                     cmdf.Connection = DBCon
                     ' Rows are ordered by Fecha and Hora, so within a day each Entrada is read
                     ' before its Salida.
-                    cmdf.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha = @fecha)  order by Fecha ASC, Hora ASC"
+                    cmdf.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha = @fecha)  order by Fecha ASC, TIME(Hora) ASC"
                     cmdf.Parameters.Clear()
                     cmdf.Parameters.AddWithValue("@codusuario", codusu)
                     cmdf.Parameters.AddWithValue("@fecha", fech_fich)
@@ -659,12 +659,12 @@ Partial Public Class Form1
                         Try
                             hora_retraso = reader1.Item("retraso")
                         Catch
-
+                            hora_retraso = Nothing
                         End Try
                         Try
                             hora_anticipo = reader1.Item("anticipo")
                         Catch
-
+                            hora_anticipo = Nothing
                         End Try
 
                         If es = "Entrada" Then
@@ -761,7 +761,7 @@ Partial Public Class Form1
                     End While
                     reader1 = Nothing
                     DBCon.Close()
-                    If hora_entrada = "00:00" And hora_salida = "00:00" Then
+                    If hora_salida = "00:00" Then
                         'Hay que hacer el insert con la misma hora porque el usuario no fichó
                         If Not DBCon2 Is Nothing Then
                             DBCon2.Close()
@@ -786,6 +786,7 @@ Partial Public Class Form1
                     End If
                     idfechavar4 = idfechavar4.AddDays(1)
                 End While
+                tiempo_total = tiempo_total.Add(tiempo - Date.MinValue)
 
                 'Cuando reader esta sin datos hay que hacer el INSERT
                 Dim hora_ano, resultado3 As String
@@ -795,8 +796,8 @@ Partial Public Class Form1
                 Dim hora_ano_m, resultado3_m As String
                 hora_ano_m = "0"
                 resultado3_m = "0"
-                If tiempo.Day > 1 Then
-                    hora_ano = 24 * (tiempo.Day - 1)
+                If (tiempo - Date.MinValue).Days > 0 Then
+                    hora_ano = 24 * (tiempo - Date.MinValue).Days
                 End If
                 hora_ano = Int(hora_ano) + tiempo.Hour
 
@@ -972,12 +973,12 @@ Partial Public Class Form1
                 ListBox1.Items.Add("Error " & Err.Description)
                 Exit Sub
             End Try
+            suma = "00:00:00"
+            sumahora = "00:00:00"
             While datReader2.Read()
                 codusu = datReader2.Item("id")
 
                 nomusu2 = datReader2.Item("nombre") & " " & datReader2.Item("apellidos")
-                suma = "00:00:00"
-                sumahora = "00:00:00"
                 tiempo = "00:00:00"
 
                 Dim cmdf As New MySqlCommand
@@ -993,7 +994,7 @@ Partial Public Class Form1
                     End If
                     DBCon.Open()
                     cmdf.Connection = DBCon
-                    cmdf.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha = @fecha)  order by Fecha ASC, Hora ASC"
+                    cmdf.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha = @fecha)  order by Fecha ASC, TIME(Hora) ASC"
                     cmdf.Parameters.Clear()
                     cmdf.Parameters.AddWithValue("@codusuario", codusu)
                     cmdf.Parameters.AddWithValue("@fecha", fech_fich)
@@ -1011,12 +1012,12 @@ Partial Public Class Form1
                         Try
                             hora_retraso = reader1.Item("retraso")
                         Catch
-
+                            hora_retraso = Nothing
                         End Try
                         Try
                             hora_anticipo = reader1.Item("anticipo")
                         Catch
-
+                            hora_anticipo = Nothing
                         End Try
 
                         If es = "Entrada" Then
@@ -1111,7 +1112,7 @@ Partial Public Class Form1
                     End While
                     reader1 = Nothing
                     DBCon.Close()
-                    If hora_entrada = "00:00" And hora_salida = "00:00" Then
+                    If hora_salida = "00:00" Then
                         'Hay que hacer el insert con la misma hora porque el usuario no fichó
                         If Not DBCon2 Is Nothing Then
                             DBCon2.Close()
@@ -1136,6 +1137,7 @@ Partial Public Class Form1
                     End If
                     idfechavar6 = idfechavar6.AddDays(1)
                 End While
+                tiempo_total = tiempo_total.Add(tiempo - Date.MinValue)
 
                 'Cuando reader esta sin datos hay que hacer el INSERT
                 Dim hora_ano, resultado3 As String
@@ -1145,8 +1147,8 @@ Partial Public Class Form1
                 Dim hora_ano_m, resultado3_m As String
                 hora_ano_m = "0"
                 resultado3_m = "0"
-                If tiempo.Day > 1 Then
-                    hora_ano = 24 * (tiempo.Day - 1)
+                If (tiempo - Date.MinValue).Days > 0 Then
+                    hora_ano = 24 * (tiempo - Date.MinValue).Days
                 End If
                 hora_ano = Int(hora_ano) + tiempo.Hour
 
@@ -1317,12 +1319,12 @@ Partial Public Class Form1
                 ListBox1.Items.Add("Error " & Err.Description)
                 Exit Sub
             End Try
+            suma = "00:00:00"
+            sumahora = "00:00:00"
             While datReader3.Read()
                 codusu = datReader3.Item("id")
 
                 nomusu2 = datReader3.Item("nombre") & " " & datReader3.Item("apellidos")
-                suma = "00:00:00"
-                sumahora = "00:00:00"
                 tiempo = "00:00:00"
 
 
@@ -1351,7 +1353,7 @@ Partial Public Class Form1
                 DBCon.Open()
                 cmdf.Connection = DBCon
                 'aqui por los datos que se ha seleccionado
-                cmdf.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @desde And @hasta)  order by Fecha ASC, Hora ASC"
+                cmdf.CommandText = "SELECT * FROM fichajes where (codusuario = @codusuario) and (fecha between @desde And @hasta)  order by Fecha ASC, TIME(Hora) ASC"
                 cmdf.Parameters.AddWithValue("@codusuario", codusu)
                 cmdf.Parameters.AddWithValue("@desde", fichemp.fechalistadosemp1.Text)
                 cmdf.Parameters.AddWithValue("@hasta", fichemp.fechalistadosemp2.Text)
@@ -1369,12 +1371,12 @@ Partial Public Class Form1
                     Try
                         hora_retraso = reader4.Item("retraso")
                     Catch
-
+                        hora_retraso = Nothing
                     End Try
                     Try
                         hora_anticipo = reader4.Item("anticipo")
                     Catch
-
+                        hora_anticipo = Nothing
                     End Try
 
                     If es = "Entrada" Then
@@ -1474,6 +1476,7 @@ Partial Public Class Form1
                 End While
                 reader4 = Nothing
                 DBCon.Close()
+                tiempo_total = tiempo_total.Add(tiempo - Date.MinValue)
 
 
                 'Cuando reader esta sin datos hay que hacer el INSERT
@@ -1484,8 +1487,8 @@ Partial Public Class Form1
                 Dim hora_ano_m, resultado3_m As String
                 hora_ano_m = "0"
                 resultado3_m = "0"
-                If tiempo.Day > 1 Then
-                    hora_ano = 24 * (tiempo.Day - 1)
+                If (tiempo - Date.MinValue).Days > 0 Then
+                    hora_ano = 24 * (tiempo - Date.MinValue).Days
                 End If
                 hora_ano = Int(hora_ano) + tiempo.Hour
 
@@ -1649,29 +1652,27 @@ Partial Public Class Form1
         hora_ano_m3 = "0"
         resultado_total = "0"
         resultado3_m3 = "0"
-        ' These totals read tiempo, suma and sumahora as they stand after the branch above. The
-        ' department, section and all-staff branches reset all three at the start of each
-        ' employee, so on those paths the labels and amounts below cover only the last employee
-        ' read. The single-employee branch never resets them, so there they cover the whole range.
-        If tiempo.Day > 1 Then
-            hora_ano3 = 24 * (tiempo.Day - 1)
+        ' These totals read tiempo_total, suma and sumahora as they stand after the branch
+        ' above, so the labels and amounts below cover every employee listed.
+        If (tiempo_total - Date.MinValue).Days > 0 Then
+            hora_ano3 = 24 * (tiempo_total - Date.MinValue).Days
         End If
         ' hora_ano3 and hora_ano_m3 are kept as text, with a leading zero, for the labels. Int
         ' turns them back into numbers for the price, and the zero does not change the value.
-        hora_ano3 = Int(hora_ano3) + tiempo.Hour
+        hora_ano3 = Int(hora_ano3) + tiempo_total.Hour
 
         If Len(hora_ano3) = 1 Then
             hora_ano3 = "0" & hora_ano3
 
         End If
-        hora_ano_m3 = tiempo.Minute
+        hora_ano_m3 = tiempo_total.Minute
 
 
         If Len(hora_ano_m3) = 1 Then
             hora_ano_m3 = "0" & hora_ano_m3
 
         End If
-        resultado3_m3 = tiempo.Second
+        resultado3_m3 = tiempo_total.Second
 
         If Len(resultado3_m3) = 1 Then
             resultado3_m3 = "0" & resultado3_m3
@@ -1699,8 +1700,8 @@ Partial Public Class Form1
         resultado2_m = "0"
         ' suma and sumahora are formatted in the same way as tiempo. Their hour and minute strings
         ' are reused as numbers in the imphe line below.
-        If suma.Day > 1 Then
-            hora_ano2 = 24 * (suma.Day - 1)
+        If (suma - Date.MinValue).Days > 0 Then
+            hora_ano2 = 24 * (suma - Date.MinValue).Days
         End If
         hora_ano2 = Int(hora_ano2) + suma.Hour
 
@@ -1723,8 +1724,8 @@ Partial Public Class Form1
         End If
         resultado2 = hora_ano2 & ":" & hora_ano2_m & ":" & resultado2_m
         '*********************************************************************
-        If sumahora.Day > 1 Then
-            hora_ano4 = 24 * (sumahora.Day - 1)
+        If (sumahora - Date.MinValue).Days > 0 Then
+            hora_ano4 = 24 * (sumahora - Date.MinValue).Days
         End If
         hora_ano4 = Int(hora_ano4) + sumahora.Hour
 

@@ -65,7 +65,7 @@ Partial Public Class Form1
 
         Catch
             MsgBox("Error")
-
+            DBCon.Close()
             Exit Sub
 
         End Try
@@ -137,6 +137,7 @@ Partial Public Class Form1
             reader = Cmd.ExecuteReader
         Catch
             MsgBox("Error " & Err.Description)
+            DBCon.Close()
             Exit Sub
         End Try
         ' With several rows, tvalor keeps the last one. With no rows it keeps the value from the

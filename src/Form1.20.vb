@@ -36,6 +36,7 @@ Partial Public Class Form1
         Dim Horas_trabajadas As Date
         Dim horas_trabajadas3 As Date
         Dim horas_totales As Date
+        Dim horas_totales_todos As Date
         Dim horasTrabajadas_texto As String
         Dim salida As Date
         Dim fechafinal As Date
@@ -116,7 +117,7 @@ Partial Public Class Form1
         Dim QueryCreacion As String
         Dim Sqlcrearquina As MySqlCommand
         'crear tabla si no existe
-        QueryCreacion = "CREATE TABLE `" + creara_tablatemp + "` (  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+        QueryCreacion = "CREATE TABLE `" + creara_tablatemp + "` (  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
         Sqlcrearquina = New MySqlCommand
         Sqlcrearquina.CommandText = QueryCreacion
         Sqlcrearquina.CommandType = CommandType.Text
@@ -251,15 +252,16 @@ Partial Public Class Form1
                     fecha = myReader("fecha")
 
                     Try
-                        ' A null or non-date retraso throws on the cast and the error is
-                        ' swallowed. The previous row's retraso is then kept and added again.
-                        ' The same applies to anticipo below.
+                        ' A null or non-date retraso throws on the cast and counts as no
+                        ' time. The same applies to anticipo below.
                         retraso = myReader("retraso")
                     Catch
+                        retraso = Nothing
                     End Try
                     Try
                         anticipo = myReader("anticipo")
                     Catch
+                        anticipo = Nothing
                     End Try
                     ' Rows come ordered by date and then time, so each exit is paired with the
                     ' latest entry read before it. Any ES value other than exactly "Entrada"
@@ -394,6 +396,7 @@ Partial Public Class Form1
                 End While
                 myReader = Nothing
                 DBCon.Close()
+                horas_totales_todos = horas_totales_todos.Add(horas_totales - Date.MinValue)
 
                 'CALCULO PARA PONER HORA TRABAJADA ..........................
                 Dim horastrab As String
@@ -409,11 +412,11 @@ Partial Public Class Form1
                 month = horas_totales.Month
                 day = horas_totales.Day
 
-                ' Past 31 days the sum moves into February and Day starts again at 1, so
-                ' January's 31 days are added back. For example, 800 h is held as 0001-02-03
-                ' 08:00:00: day 3 + 31 = 34, and 24 × 33 + 8 = 800.
+                ' Past 31 days the sum moves into later months and Day starts again at 1, so
+                ' the day is counted from 0001-01-01 instead. For example, 800 h is held as
+                ' 0001-02-03 08:00:00: 33 whole days, day 34, and 24 × 33 + 8 = 800.
                 If month > 1 Then
-                    day = day + (31)
+                    day = (horas_totales - Date.MinValue).Days + 1
                 End If
 
                 If day > 1 Then
@@ -631,14 +634,16 @@ Partial Public Class Form1
                     ListBox1.Items.Add("Error " & Err.Description)
                     Exit Sub
                 End Try
+                ' The retraso and anticipo sums run over every listed user, for the labels at
+                ' the end. "00:00:00" converts to 0001-01-01 00:00:00, the same starting point
+                ' as an unassigned Date.
+                fecha_Adelanto_entrada = "00:00:00"
+                fecha_Adelanto_salida = "00:00:00"
                 ' Every listed user gets a total row, even with no clockings in the range.
                 While myreader3.Read
                     id = myreader3("id")
                     usuario = myreader3("nombre") & " " & myreader3("apellidos")
-                    ' The per-employee sums restart for each user. "00:00:00" converts to
-                    ' 0001-01-01 00:00:00, the same starting point as an unassigned Date.
-                    fecha_Adelanto_entrada = "00:00:00"
-                    fecha_Adelanto_salida = "00:00:00"
+                    ' The hour sum restarts for each user.
                     horas_totales = "00:00:00"
 
                     'Miramos si hay que hacer un bucle para cada usuario
@@ -683,10 +688,12 @@ Partial Public Class Form1
                         Try
                             retraso = myReader("retraso")
                         Catch
+                            retraso = Nothing
                         End Try
                         Try
                             anticipo = myReader("anticipo")
                         Catch
+                            anticipo = Nothing
                         End Try
                         If es = "Entrada" Then
                             hora = myReader("hora")
@@ -787,6 +794,7 @@ Partial Public Class Form1
                     End While
                     myReader = Nothing
                     DBCon.Close()
+                    horas_totales_todos = horas_totales_todos.Add(horas_totales - Date.MinValue)
 
                     'CALCULO PARA PONER HORA TRABAJADA ..........................
                     Dim horastrab As String
@@ -798,10 +806,10 @@ Partial Public Class Form1
                     Dim seconds1 As String
                     seconds1 = "0"
 
-                    ' Hours come out as 24 × (Day − 1) + Hour, as in the single-employee
-                    ' branch.
-                    If horas_totales.Day > 1 Then
-                        months = 24 * (horas_totales.Day - 1)
+                    ' Hours come out as 24 × whole days since 0001-01-01 + Hour, as in the
+                    ' single-employee branch.
+                    If (horas_totales - Date.MinValue).Days > 0 Then
+                        months = 24 * (horas_totales - Date.MinValue).Days
                     End If
 
                     months = Int(months) + horas_totales.Hour
@@ -984,11 +992,11 @@ Partial Public Class Form1
                     ListBox1.Items.Add("Error " & Err.Description)
                     Exit Sub
                 End Try
+                fecha_Adelanto_entrada = "00:00:00"
+                fecha_Adelanto_salida = "00:00:00"
                 While myreader3.Read
                     id = myreader3("id")
                     usuario = myreader3("nombre") & " " & myreader3("apellidos")
-                    fecha_Adelanto_entrada = "00:00:00"
-                    fecha_Adelanto_salida = "00:00:00"
                     horas_totales = "00:00:00"
                     'Miramos si hay que hacer un bucle para cada usuario
                     iguales = Len(.usuariosempa.SelectedItem.ToString)
@@ -1029,10 +1037,12 @@ Partial Public Class Form1
                         Try
                             retraso = myReader("retraso")
                         Catch
+                            retraso = Nothing
                         End Try
                         Try
                             anticipo = myReader("anticipo")
                         Catch
+                            anticipo = Nothing
                         End Try
                         If es = "Entrada" Then
                             hora = myReader("hora")
@@ -1132,6 +1142,7 @@ Partial Public Class Form1
                     End While
                     myReader = Nothing
                     DBCon.Close()
+                    horas_totales_todos = horas_totales_todos.Add(horas_totales - Date.MinValue)
 
                     'CALCULO PARA PONER HORA TRABAJADA ..........................
                     Dim horastrab As String
@@ -1143,8 +1154,8 @@ Partial Public Class Form1
                     Dim seconds1 As String
                     seconds1 = "0"
 
-                    If horas_totales.Day > 1 Then
-                        months = 24 * (horas_totales.Day - 1)
+                    If (horas_totales - Date.MinValue).Days > 0 Then
+                        months = 24 * (horas_totales - Date.MinValue).Days
                     End If
 
                     months = Int(months) + horas_totales.Hour
@@ -1328,12 +1339,12 @@ Partial Public Class Form1
                     ListBox1.Items.Add("Error " & Err.Description)
                     Exit Sub
                 End Try
+                fecha_Adelanto_entrada = "00:00:00"
+                fecha_Adelanto_salida = "00:00:00"
                 While myreader3.Read
                     id = myreader3("id")
 
                     usuario = myreader3("nombre") & " " & myreader3("apellidos")
-                    fecha_Adelanto_entrada = "00:00:00"
-                    fecha_Adelanto_salida = "00:00:00"
                     horas_totales = "00:00:00"
                     'Miramos si hay que hacer un bucle para cada usuario
                     iguales = Len(.usuariosempa.SelectedItem.ToString)
@@ -1374,10 +1385,12 @@ Partial Public Class Form1
                         Try
                             retraso = myReader("retraso")
                         Catch
+                            retraso = Nothing
                         End Try
                         Try
                             anticipo = myReader("anticipo")
                         Catch
+                            anticipo = Nothing
                         End Try
                         If es = "Entrada" Then
                             hora = myReader("hora")
@@ -1486,6 +1499,7 @@ Partial Public Class Form1
                     End While
                     myReader = Nothing
                     DBCon.Close()
+                    horas_totales_todos = horas_totales_todos.Add(horas_totales - Date.MinValue)
 
                     'CALCULO PARA PONER HORA TRABAJADA ..........................
                     Dim horastrab As String
@@ -1497,8 +1511,8 @@ Partial Public Class Form1
                     Dim seconds1 As String
                     seconds1 = "0"
 
-                    If horas_totales.Day > 1 Then
-                        months = 24 * (horas_totales.Day - 1)
+                    If (horas_totales - Date.MinValue).Days > 0 Then
+                        months = 24 * (horas_totales - Date.MinValue).Days
                     End If
 
                     months = Int(months) + horas_totales.Hour
@@ -1668,8 +1682,8 @@ Partial Public Class Form1
 
             'CALCULO PARA PONER HORA TRABAJADA ..........................
             Dim horastrabtotal As String
-            ' Formats horas_totales as it stands after the branches, for the thoras label and
-            ' the normal pay.
+            ' Formats the hours of every listed employee, for the thoras label and the normal
+            ' pay.
             horastrabtotal = "0"
             Dim monthstotal As String
             monthstotal = "0"
@@ -1678,23 +1692,23 @@ Partial Public Class Form1
             Dim secondstotal As String
             secondstotal = "0"
 
-            If horas_totales.Day > 1 Then
-                monthstotal = 24 * (horas_totales.Day - 1)
+            If (horas_totales_todos - Date.MinValue).Days > 0 Then
+                monthstotal = 24 * (horas_totales_todos - Date.MinValue).Days
             End If
 
-            monthstotal = Int(monthstotal) + horas_totales.Hour
+            monthstotal = Int(monthstotal) + horas_totales_todos.Hour
 
             If Len(monthstotal) = 1 Then
                 monthstotal = "0" + monthstotal
             End If
 
-            minutestotal = horas_totales.Minute
+            minutestotal = horas_totales_todos.Minute
 
             If Len(minutestotal) = 1 Then
                 minutestotal = "0" + minutestotal
             End If
 
-            secondstotal = horas_totales.Second
+            secondstotal = horas_totales_todos.Second
 
             If Len(secondstotal) = 1 Then
                 secondstotal = "0" + secondstotal
@@ -1718,9 +1732,9 @@ Partial Public Class Form1
 
             ' fecha_Adelanto_entrada holds the summed retraso values and fecha_Adelanto_salida
             ' the summed anticipo values. Both are counted from 0001-01-01 like horas_totales
-            ' and formatted the same way, 24 × (Day − 1) + Hour.
-            If fecha_Adelanto_entrada.Day > 1 Then
-                months2 = 24 * (fecha_Adelanto_entrada.Day - 1)
+            ' and formatted the same way, 24 × whole days + Hour.
+            If (fecha_Adelanto_entrada - Date.MinValue).Days > 0 Then
+                months2 = 24 * (fecha_Adelanto_entrada - Date.MinValue).Days
             End If
 
             months2 = Int(months2) + fecha_Adelanto_entrada.Hour
@@ -1753,8 +1767,8 @@ Partial Public Class Form1
             Dim seconds4 As String
             seconds4 = "0"
 
-            If fecha_Adelanto_salida.Day > 1 Then
-                months4 = 24 * (fecha_Adelanto_salida.Day - 1)
+            If (fecha_Adelanto_salida - Date.MinValue).Days > 0 Then
+                months4 = 24 * (fecha_Adelanto_salida - Date.MinValue).Days
             End If
 
             months4 = Int(months4) + fecha_Adelanto_salida.Hour

@@ -76,6 +76,7 @@ Partial Public Class Form1
             dr = cmd1.ExecuteReader()
         Catch
             ListBox1.Items.Add("Error " + Err.Description)
+            DBCon.Close()
             Exit Sub
         End Try
 
@@ -120,6 +121,7 @@ Partial Public Class Form1
             dr = command1.ExecuteReader()
         Catch
             ListBox1.Items.Add("Error " + Err.Description)
+            DBCon.Close()
             Exit Sub
         End Try
         While dr.Read
@@ -171,6 +173,7 @@ Partial Public Class Form1
             dr = command1.ExecuteReader()
         Catch
             ListBox1.Items.Add("Error " + Err.Description)
+            DBCon.Close()
             Exit Sub
         End Try
         While dr.Read

@@ -68,7 +68,7 @@ Partial Public Class Form1
         Dim fech2 = Format(fech.Date, "yyyy/mm/dd")
         ' The table is created in schema bd, but the inserts and showgrid6 name it unqualified.
         ' They only reach the same table when bd is the connection's default database.
-        Dim sqlCreateTable As String = "CREATE TABLE `" & bd & "`.`" & tabla & "` (  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+        Dim sqlCreateTable As String = "CREATE TABLE `" & bd & "`.`" & tabla & "` (  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
 
         Dim command As MySqlCommand
         command = New MySqlCommand
@@ -239,7 +239,9 @@ Partial Public Class Form1
 
                     Try
 
-                        thtotal = sTiempo(hora_inicio, hora_final)
+                        ' An end time before the start time is on the next day: the incident
+                        ' went past midnight.
+                        thtotal = sTiempo(hora_inicio, If(hora_final < hora_inicio, hora_final.AddDays(1), hora_final))
 
                     Catch
 
@@ -251,8 +253,8 @@ Partial Public Class Form1
                         ' Only the Hour, Minute and Second parts of each duration are added to the
                         ' running total. Example: 01:30:00 then 02:45:00 gives 04:15:00. thfinal
                         ' starts at Date's default value, so a total past 24 hours moves into the
-                        ' next day; 26 hours shows as 2 January at 02:00. In the all-employees
-                        ' branch one total covers every user.
+                        ' next day; 26 hours is 2 January at 02:00, which the label shows as
+                        ' 26:00:00. In the all-employees branch one total covers every user.
                         thfinal = thfinal.AddHours(thtotal.Hour)
                         thfinal = thfinal.AddMinutes(thtotal.Minute)
 
@@ -371,7 +373,7 @@ Partial Public Class Form1
 
                         Try
 
-                            thtotal = sTiempo(hora_inicio, hora_final)
+                            thtotal = sTiempo(hora_inicio, If(hora_final < hora_inicio, hora_final.AddDays(1), hora_final))
 
                         Catch
 
@@ -438,14 +440,14 @@ Partial Public Class Form1
         Select Case idioma
             Case 0
 
-                listado.thoras.Text = "Total Horas en Incidencias: " & thfinal
+                listado.thoras.Text = "Total Horas en Incidencias: " & DateDiff("h", Date.MinValue, thfinal) & Format(thfinal, ":mm:ss")
 
             Case 1
-                listado.thoras.Text = "Total Hours in Incidence: " & thfinal
+                listado.thoras.Text = "Total Hours in Incidence: " & DateDiff("h", Date.MinValue, thfinal) & Format(thfinal, ":mm:ss")
             Case 2
-                listado.thoras.Text = "Stunden Alle Vorfälle: " & thfinal
+                listado.thoras.Text = "Stunden Alle Vorfälle: " & DateDiff("h", Date.MinValue, thfinal) & Format(thfinal, ":mm:ss")
             Case 3
-                listado.thoras.Text = "Total Hores en Incidències:" & thfinal
+                listado.thoras.Text = "Total Hores en Incidències:" & DateDiff("h", Date.MinValue, thfinal) & Format(thfinal, ":mm:ss")
         End Select
 
 

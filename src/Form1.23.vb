@@ -506,7 +506,10 @@ Partial Public Class Form1
         For j = 0 To filas - 1 Step 1
             For i = 0 To columnas - 1 Step 1
 
-                x = x & datgr.Item(i, j).Value & ";"
+                Dim celda As String = "" & datgr.Item(i, j).Value
+                ' A field holding the separator or a line break is quoted, so it stays one cell.
+                If celda.Contains(";") Or celda.Contains(vbCr) Or celda.Contains(vbLf) Then celda = """" & celda.Replace("""", """""") & """"
+                x = x & celda & ";"
 
             Next
             x = Mid(x, 1, x.ToString.Length - 1)

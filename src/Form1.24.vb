@@ -80,7 +80,7 @@ Partial Public Class Form1
             Dim enc As New encriptador
             Dim rutamod As String = "c:\infodcpr2\configuracion\coda.dp"
             Dim cadena As String = enc.EncriptarCadena(My.Settings.cod_Admin)
-            Dim fil As FileStream = File.Open(rutamod, FileMode.OpenOrCreate, FileAccess.Write)
+            Dim fil As FileStream = File.Open(rutamod, FileMode.Create, FileAccess.Write)
             Dim write As StreamWriter = New StreamWriter(fil)
             write.Write(cadena)
             write.Close()
@@ -88,7 +88,7 @@ Partial Public Class Form1
 
             rutamod = "c:\infodcpr2\configuracion\codu.dp"
             Dim cadena1 As String = enc.EncriptarCadena(My.Settings.cod_usu)
-            Dim fil1 As FileStream = File.Open(rutamod, FileMode.OpenOrCreate, FileAccess.Write)
+            Dim fil1 As FileStream = File.Open(rutamod, FileMode.Create, FileAccess.Write)
             Dim write1 As StreamWriter = New StreamWriter(fil1)
             write1.Write(cadena1)
             write1.Close()
@@ -355,7 +355,7 @@ Partial Public Class Form1
         Catch ex As Exception
 
         End Try
-        DBCon.Close()
+        dbCon_ext.Close()
     End Sub
     Public Sub update_empresa(ByVal empresa As String, ByVal nif As String, ByVal direccion As String, ByVal telefono As String, ByVal email As String, ByVal ciudad As String)
 
@@ -387,7 +387,7 @@ Partial Public Class Form1
         Dim Path_Destino As String = ""
         Path_Destino = "c:\infoDCPR2\AdaptadorW7.rar"
 
-        Call Descargar_Archivo("http://www.velnenix.example/files/AdaptadorW7.rar", Path_Destino)
+        Call Descargar_Archivo("https://www.velnenix.example/files/AdaptadorW7.rar", Path_Destino)
         Try
             System.Diagnostics.Process.Start("c:\infoDCPR2\AdaptadorW7.rar")
         Catch

@@ -120,8 +120,7 @@ Partial Public Class Form1
     Private Sub ToolStripButton16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton16.Click
         configuracion.ruta_bd_h.Text = My.Settings.ruta_bd_h
         Dim ubicacion_xy As New Point(Me.Location.X + 209, Me.Location.Y + 25)
-        ' The department list must be filled before SelectedIndex is set, or the stored index
-        ' would point past the end.
+        ' The department list must be filled before the stored department is chosen in it.
         llenardepartamentos_opciones()
         ' This only ever ticks the box. For any other setting the box keeps whatever state the
         ' dialog last had.
@@ -129,8 +128,8 @@ Partial Public Class Form1
             configuracion.CheckBox13.Checked = True
         End If
         If My.Settings.depa_limi <> "" Then
-            ' depa_limi stores a list index, not a department id.
-            configuracion.departamento.SelectedIndex = Int(My.Settings.depa_limi)
+            ' depa_limi stores a department id (Button18); its item starts with that id.
+            configuracion.departamento.SelectedIndex = configuracion.departamento.FindString(My.Settings.depa_limi & " - ")
         End If
 
         configuracion.Location = ubicacion_xy
@@ -395,8 +394,8 @@ Partial Public Class Form1
         Dim Lector As IDataReader
         Dim Comando As MySqlCommand
         Dim id_t As String
-        ' Only an unknown card clears the flag again inside this function. A recognised card
-        ' leaves en_ello set after return.
+        ' Only an unknown card or a failed query clears the flag again inside this function. A
+        ' recognised card leaves en_ello set after return.
         en_ello = True
         id_t = ""
 
@@ -422,6 +421,8 @@ Partial Public Class Form1
             Lector = Comando.ExecuteReader()
         Catch ex As Exception
             ListBox1.Items.Add(ex.ToString)
+            DBCon3.Close()
+            en_ello = False
 
             Exit Function
         End Try

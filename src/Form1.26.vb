@@ -728,7 +728,7 @@ Partial Public Class Form1
     Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
         ' ShowDialog is modal, so this handler waits here until the popup closes. Its position
         ' comes from the saved V_E_X and V_E_Y settings.
-        If GroupBox5.Visible = True Then
+        If GroupBox5.Visible = True And CheckBox3.Checked = True Then
             Ventana_emergente.TopMost = True
             Ventana_emergente.Location = New Point(My.Settings.V_E_X, My.Settings.V_E_Y)
 

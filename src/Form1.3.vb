@@ -48,7 +48,7 @@ Partial Public Class Form1
         Catch
         End Try
 
-        consultaSQL = "CREATE TABLE `" & bd & "`.`" & nombretablafichajes & "` (  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+        consultaSQL = "CREATE TABLE `" & bd & "`.`" & nombretablafichajes & "` (  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
 
         miComando = New MySqlCommand
 
@@ -151,7 +151,7 @@ Partial Public Class Form1
                 fichajes_entrada_hora_sumar_tiempo = "00:00:00"
                 fichajes_entrada_tiempo_mas_salida = "00:00:00"
                 fichajes_salida_hora = "00:00:00"
-                fichajes_salida_hora = "00:00:00"
+                fichajes_entrada_hora = "00:00:00"
 
                 contador = contador + 1
                 dato_buscando = datos("id")
@@ -481,13 +481,14 @@ Partial Public Class Form1
 
         Else
             Try
-                Descargar_Archivo("http://www.velnenix.example/files/AdaptadorW7.rar", path_descarga)
-                Try
-                    MsgBox("Se descargo el Adaptador, descomprimalo y ejecutelo por favor")
-                    Process.Start("c:\infoDCPR2\AdaptadorW7.rar")
+                If Descargar_Archivo("https://www.velnenix.example/files/AdaptadorW7.rar", path_descarga) Then
+                    Try
+                        MsgBox("Se descargo el Adaptador, descomprimalo y ejecutelo por favor")
+                        Process.Start("c:\infoDCPR2\AdaptadorW7.rar")
 
-                Catch
-                End Try
+                    Catch
+                    End Try
+                End If
             Catch
             End Try
         End If

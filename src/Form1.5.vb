@@ -161,7 +161,7 @@ Partial Public Class Form1
             recuperar_configuracion(7)
             My.Settings.cod_Admin = tvalor
             Dim TextoAEncriptar As String = e_D.EncriptarCadena(My.Settings.cod_Admin)
-            Dim archivo As FileStream = IO.File.Open(v_ruta_d, FileMode.OpenOrCreate, FileAccess.Write)
+            Dim archivo As FileStream = IO.File.Open(v_ruta_d, FileMode.Create, FileAccess.Write)
             Dim Escritor As New StreamWriter(archivo)
             Escritor.Write(TextoAEncriptar)
             Escritor.Close()
@@ -893,7 +893,7 @@ salirform:
             recuperar_configuracion(7)
             My.Settings.cod_Admin = tvalor
             Dim TextoAEncriptar As String = e_D.EncriptarCadena(My.Settings.cod_Admin)
-            Dim archivo As FileStream = IO.File.Open(v_ruta_d, FileMode.OpenOrCreate, FileAccess.Write)
+            Dim archivo As FileStream = IO.File.Open(v_ruta_d, FileMode.Create, FileAccess.Write)
             Dim Escritor As New StreamWriter(archivo)
             Escritor.Write(TextoAEncriptar)
             Escritor.Close()
@@ -906,7 +906,7 @@ salirform:
             recuperar_configuracion(9)
             My.Settings.cod_usu = tvalor
             Dim TextoAEncriptar As String = e_D.EncriptarCadena(My.Settings.cod_usu)
-            Dim archivo As FileStream = IO.File.Open(v_ruta_d, FileMode.OpenOrCreate, FileAccess.Write)
+            Dim archivo As FileStream = IO.File.Open(v_ruta_d, FileMode.Create, FileAccess.Write)
             Dim Escritor As New StreamWriter(archivo)
             Escritor.Write(TextoAEncriptar)
             Escritor.Close()
@@ -956,7 +956,7 @@ Bd:
                         cmd6.CommandType = CommandType.Text
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.13", 4)
                         bdnec = "1.13"
                         GoTo Bd
 
@@ -965,7 +965,7 @@ Bd:
                         If Not DBCon Is Nothing Then DBCon.Close()
                         DBCon.Open()
                         ' Creamos tabla y añadimos campos 
-                        Dim SQL6 As String = "CREATE TABLE `" & bd_esc & "`.`empresa`(  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+                        Dim SQL6 As String = "CREATE TABLE `" & bd_esc & "`.`empresa`(  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
                         Dim cmd6 As New MySql.Data.MySqlClient.MySqlCommand
                         cmd6.CommandText = SQL6
                         cmd6.CommandType = CommandType.Text
@@ -1021,7 +1021,7 @@ Bd:
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
 
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.14", 4)
                         DBCon.Close()
                         bdnec = "1.14"
                         GoTo Bd
@@ -1037,7 +1037,7 @@ Bd:
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
 
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.15", 4)
                         DBCon.Close()
                         bdnec = "1.15"
                         GoTo Bd
@@ -1061,7 +1061,7 @@ Bd:
                         cmd6.ExecuteNonQuery()
 
                         ' Creamos tabla y añadimos campos 
-                        SQL6 = "CREATE TABLE `" & bd_esc & "`.`fichajes_erroneos` (  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+                        SQL6 = "CREATE TABLE `" & bd_esc & "`.`fichajes_erroneos` (  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
                         cmd6 = New MySql.Data.MySqlClient.MySqlCommand
                         cmd6.CommandText = SQL6
                         cmd6.CommandType = CommandType.Text
@@ -1088,7 +1088,7 @@ Bd:
                         cmd6.CommandType = CommandType.Text
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.16", 4)
                         DBCon.Close()
                         bdnec = "1.16"
                         GoTo Bd
@@ -1106,7 +1106,7 @@ Bd:
                             cmd6.ExecuteNonQuery()
                         Catch
                         End Try
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.17", 4)
                         DBCon.Close()
                         bdnec = "1.17"
                         GoTo Bd
@@ -1122,7 +1122,7 @@ Bd:
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
 
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.18", 4)
                         DBCon.Close()
                         bdnec = "1.18"
                         GoTo Bd
@@ -1136,7 +1136,7 @@ Bd:
                         cmd6.CommandType = CommandType.Text
                         cmd6.Connection = DBCon
                         cmd6.ExecuteNonQuery()
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.19", 4)
                         DBCon.Close()
                         bdnec = "1.19"
                         GoTo Bd
@@ -1152,18 +1152,19 @@ Bd:
                             cmd6.Connection = DBCon
                             cmd6.ExecuteNonQuery()
 
-                            UPDATE_CONFIGURACION(versionbd, 4)
+                            UPDATE_CONFIGURACION("1.209", 4)
                             DBCon.Close()
                             bdnec = "1.209"
                             GoTo Bd
                         Catch
+                            Throw
                         End Try
                         GoTo Actualizacion_Bd_fin
                     Case "1.209"
                         Try
                             If Not DBCon Is Nothing Then DBCon.Close()
                             DBCon.Open()
-                            Dim SQL6 As String = "CREATE TABLE `" & bd_esc & "`.`fichajes_automaticos` (  `id` int(11) NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
+                            Dim SQL6 As String = "CREATE TABLE `" & bd_esc & "`.`fichajes_automaticos` (  `id` int(11) NOT NULL AUTO_INCREMENT,  PRIMARY KEY (`id`)) ENGINE=InnoDB;"
                             Dim cmd6 As New MySql.Data.MySqlClient.MySqlCommand
                             cmd6.CommandText = SQL6
                             cmd6.CommandType = CommandType.Text
@@ -1219,11 +1220,12 @@ Bd:
                             cmd6.Connection = DBCon
                             cmd6.ExecuteNonQuery()
 
-                            UPDATE_CONFIGURACION(versionbd, 4)
+                            UPDATE_CONFIGURACION("1.210", 4)
                             DBCon.Close()
                             bdnec = "1.210"
                             GoTo Bd
                         Catch
+                            Throw
                         End Try
                         GoTo Actualizacion_Bd_fin
                     Case "1.210"
@@ -1238,11 +1240,12 @@ Bd:
                             cmd6.Connection = DBCon
                             cmd6.ExecuteNonQuery()
 
-                            UPDATE_CONFIGURACION(versionbd, 4)
+                            UPDATE_CONFIGURACION("1.211", 4)
                             DBCon.Close()
                             bdnec = "1.211"
                             GoTo Bd
                         Catch
+                            Throw
                         End Try
                         GoTo Actualizacion_Bd_fin
                     Case "1.211"
@@ -1257,11 +1260,12 @@ Bd:
                             cmd6.Connection = DBCon
                             cmd6.ExecuteNonQuery()
 
-                            UPDATE_CONFIGURACION(versionbd, 4)
+                            UPDATE_CONFIGURACION("1.212", 4)
                             DBCon.Close()
                             bdnec = "1.212"
                             GoTo Bd
                         Catch
+                            Throw
                         End Try
                         GoTo Actualizacion_Bd_fin
                     Case "1.212"
@@ -1277,7 +1281,7 @@ Bd:
                             cmd6.ExecuteNonQuery()
                         Catch
                         End Try
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.213", 4)
                         DBCon.Close()
                         bdnec = "1.213"
                         GoTo Bd
@@ -1296,7 +1300,7 @@ Bd:
                         Catch
                         End Try
 
-                        UPDATE_CONFIGURACION(versionbd, 4)
+                        UPDATE_CONFIGURACION("1.214", 4)
                         DBCon.Close()
                         bdnec = "1.214"
                         GoTo Bd
@@ -1363,7 +1367,7 @@ Actualizacion_Bd_fin:
             ListBox1.Items.Add("S.E. Error")
         End Try
 
-        recuperar_configuracion(7)
+        recuperar_configuracion(8)
         Try
             My.Settings.cierre_Auto_inci = tvalor
             If My.Settings.cierre_Auto_inci = "1" Then

@@ -134,11 +134,12 @@ Partial Public Class Form1
         End While
         readeraa.Close()
 
-        ' Dots are stripped and the rest read as a whole number, so "2.01" becomes 201 and "2.10"
-        ' becomes 210. verApp_nueva holds this program's version from versiondcpr and verApp holds
-        ' the server's. The update panel shows only when the local number is lower.
-        Dim verApp_nueva As Integer = Microsoft.VisualBasic.Int(Microsoft.VisualBasic.Replace(versiondcpr, ".", ""))
-        Dim verApp As Integer = Microsoft.VisualBasic.Int(Microsoft.VisualBasic.Replace(Version, ".", ""))
+        ' Dots are stripped and the digits before any letter read as a whole number, so "2.01" and
+        ' "2.01J" become 201, "2.10" becomes 210 and an empty version 0. verApp_nueva holds this
+        ' program's version from versiondcpr and verApp holds the server's. The update panel shows
+        ' only when the local number is lower.
+        Dim verApp_nueva As Integer = Microsoft.VisualBasic.Val(Microsoft.VisualBasic.Replace(versiondcpr, ".", ""))
+        Dim verApp As Integer = Microsoft.VisualBasic.Val(Microsoft.VisualBasic.Replace(Version, ".", ""))
         If verApp_nueva < verApp Then
             P_Act.Visible = True
             Actualizacion.soft.Text = software

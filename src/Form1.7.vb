@@ -361,6 +361,14 @@ Partial Public Class Form1
 
         End With
         '--------------------------------------------
+        'inicio.Vb
+        With inicio
+            .Label2.Text = "Registrado a"
+            .Label4.Text = "Nº de Maquina"
+            .Label6.Text = "Nº de Serie"
+            .Label9.Text = "Todos los Derechos Registrados por VelneNix Biometria  ©  2010"
+        End With
+        '--------------------------------------------
         'Lista de Form1
         RestaurarVELTEVIKRetailToolStripMenuItem.Text = "Restaurar / Ocultar VELTEVIK Retail"
         MarcarFichajeToolStripMenuItem.Text = "Añadir Nuevo Fichaje"

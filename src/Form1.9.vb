@@ -59,7 +59,7 @@ Partial Public Class Form1
         dwReturn = SCardEstablishContext(lngRtn, 0, 0, hContext)
 
         If hContext = 0 Then
-            MsgBox(HandleError(RetVal))
+            MsgBox(HandleError(dwReturn))
         Else
             pcchReaders = 2048
             retdata(0) = 0
@@ -70,7 +70,9 @@ Partial Public Class Form1
                 RetVal = SCardListReaders(hContext, retdata(LBound(retdata)), astrReaders(LBound(astrReaders)), pcchReaders)
             Catch
                 MsgBox("Error")
+                pcchReaders = 0
             End Try
+            If RetVal <> SCARD_S_SUCCESS Then pcchReaders = 0
 
 
             ReaderList.Items.Clear()
@@ -684,6 +686,7 @@ Partial Public Class Form1
             End If
 
         Catch
+            ListBox1.Items.Add("Error " & Err.Description)
         End Try
 
         ' ActInfoDB runs whether or not the load worked.

@@ -109,6 +109,7 @@ Public Class Importar_desde_excel
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Button2.Enabled = False
         Try
             Guardaralta_importada()
 
@@ -119,6 +120,7 @@ Public Class Importar_desde_excel
             ' outside the per-row Try.
             MsgBox("Error, por favor compruebe que enlazo correctamente el numero de columna o su valor 'Vacio'")
         End Try
+        Button2.Enabled = True
 
     End Sub
 
@@ -145,7 +147,7 @@ Public Class Importar_desde_excel
                 ' in Double, so the label shows NaN instead of throwing.
                 Me.porctabla.Text = Math.Round((tot1 / (datagridview1.RowCount - 1)) * 100, 2)
                 ' The loop runs on the UI thread. DoEvents lets the bar repaint, and it also lets
-                ' button clicks run while the import is in progress.
+                ' button clicks run while the import is in progress; Importar stays off until it ends.
                 Application.DoEvents()
                 Me.Refresh()
 
@@ -163,9 +165,10 @@ Public Class Importar_desde_excel
                 If Not CheckBox2.Checked Then
 
                     Try
-                        ' Passing a String to Cells looks the column up by name, not by index. A
-                        ' missing name throws and leaves id empty.
-                        id = datagridview1.Rows.Item(tot1).Cells(I_ID.Text).Value
+                        ' The mapping text is a column number, as for the other fields. Text that
+                        ' is not a number, or a missing column, throws and leaves id empty.
+                        tot2 = Int(I_ID.Text)
+                        id = datagridview1.Rows.Item(tot1).Cells(tot2).Value
 
                     Catch oex As Exception
                         id = ""
@@ -345,12 +348,12 @@ Public Class Importar_desde_excel
                         GoTo siguiente
                     Else
                         If CheckBox2.Checked Then
-                            ' Department, section and schedule are stored as the combo
-                            ' SelectedIndex, which is -1 when nothing is chosen. The fixed columns
+                            ' Department, section and schedule are stored as the ids their
+                            ' items start with, 0 when nothing is chosen. The fixed columns
                             ' get the same constant values for every imported row.
-                            cmd.CommandText = "INSERT INTO USUARIOS(fecha_baja,huella_tomada,n_socio,dni,filename,n_tarjeta,nombre,apellidos,telefono,fechaalta,EMAIL,ANACIMIENTO, CARGO, INFOEXTRA, DEPARTAMENTO, seccion,HORARIO,DF,ACTIVO,UserFIR) values('','0',@n_socio,@dni,'',@n_tarjeta,@nombre,@apellidos,@telefono,@fechaalta,@email,@anacimiento,@cargo,@infoextra,'" & departamento.SelectedIndex & "','" & seccion.SelectedIndex & "','" & horario.SelectedIndex & "','f','" & activo & "','')"
+                            cmd.CommandText = "INSERT INTO USUARIOS(fecha_baja,huella_tomada,n_socio,dni,filename,n_tarjeta,nombre,apellidos,telefono,fechaalta,EMAIL,ANACIMIENTO, CARGO, INFOEXTRA, DEPARTAMENTO, seccion,HORARIO,DF,ACTIVO,UserFIR) values('','0',@n_socio,@dni,'',@n_tarjeta,@nombre,@apellidos,@telefono,@fechaalta,@email,@anacimiento,@cargo,@infoextra,'" & Val(departamento.SelectedItem & "") & "','" & Val(seccion.SelectedItem & "") & "','" & Val(horario.SelectedItem & "") & "','f','" & activo & "','')"
                         Else
-                            cmd.CommandText = "INSERT INTO USUARIOS(id,fecha_baja,huella_tomada,n_socio,dni,filename,n_tarjeta,nombre,apellidos,telefono,fechaalta,EMAIL,ANACIMIENTO, CARGO, INFOEXTRA, DEPARTAMENTO, seccion,HORARIO,DF,ACTIVO,UserFIR) values(@id,'','0',@n_socio,@dni,'',@n_tarjeta,@nombre,@apellidos,@telefono,@fechaalta,@email,@anacimiento,@cargo,@infoextra,'" & departamento.SelectedIndex & "','" & seccion.SelectedIndex & "','" & horario.SelectedIndex & "','f','" & activo & "','')"
+                            cmd.CommandText = "INSERT INTO USUARIOS(id,fecha_baja,huella_tomada,n_socio,dni,filename,n_tarjeta,nombre,apellidos,telefono,fechaalta,EMAIL,ANACIMIENTO, CARGO, INFOEXTRA, DEPARTAMENTO, seccion,HORARIO,DF,ACTIVO,UserFIR) values(@id,'','0',@n_socio,@dni,'',@n_tarjeta,@nombre,@apellidos,@telefono,@fechaalta,@email,@anacimiento,@cargo,@infoextra,'" & Val(departamento.SelectedItem & "") & "','" & Val(seccion.SelectedItem & "") & "','" & Val(horario.SelectedItem & "") & "','f','" & activo & "','')"
                             ' id goes in as the cell's text.
                             cmd.Parameters.AddWithValue("@id", id)
 
@@ -405,7 +408,7 @@ siguiente:
             ' them is swallowed.
             If departamento.SelectedIndex <> 0 Then
 
-                Call Form1.llenarsecciones_list_fichajes(departamento.SelectedIndex)
+                Call Form1.llenarsecciones_list_fichajes(Val(departamento.SelectedItem & ""))
 
             End If
         Catch

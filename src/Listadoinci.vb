@@ -179,7 +179,7 @@ Public Class Listadoinci
         Dim linea As String() = Nothing
 
         ' Each page carries on from row f and stops when the rows run out or yPos reaches 1100.
-        ' The HasMorePages check below uses the same 1100 mark.
+        ' The HasMorePages check below asks for another page only while rows remain.
         Do While f < Filas And yPos < 1100
             For c = 0 To Columnas - 1
                 e.Graphics.DrawString(CStr(datgr.Item(c, f).Value), newFont3, Brushes.Black, mar, yPos)
@@ -210,11 +210,15 @@ Public Class Listadoinci
         e.Graphics.DrawString("Informe Generado por VELTEVIK Retail .NET el dia: " & Now.ToString & " - Filtro de busqueda desde el " & fechalistadosemp1.Text & " hasta el " & fechalistadosemp2.Text, newFont3, Brushes.Black, 10, 1140)
         yPos += newFont3.GetHeight(e.Graphics)
         yPos += lineHeight
-        If yPos >= 1100 Then
+        If f < Filas Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
         End If
+        newFont.Dispose()
+        newFont2.Dispose()
+        newFont3.Dispose()
+        Imagen1.Dispose()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click

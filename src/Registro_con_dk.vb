@@ -127,7 +127,7 @@ Module NSDK
     End Function
 
     'incializa el encoding de la huella
-    Public Function NDSK_BioMaxFP2NSearchFP(ByVal sUserFP As String, ByVal sUserFIR As String) As Byte
+    Public Function NDSK_BioMaxFP2NSearchFP(ByVal sUserFP As String, ByRef sUserFIR As String) As Byte
         Dim iFPType As Long
         Dim bFPData() As Byte
         Dim vFPData As Object
@@ -155,7 +155,7 @@ Module NSDK
                 bFPData(i) = Val("&H" & Mid(sUserFP, i * 2 + 1, 2))
             Next
             vFPData = bFPData
-            iFPDataSize = Len(vFPData)
+            iFPDataSize = UBound(vFPData) + 1
             bExternal = True
             lFIRHeaderLen = 0
             objFPDAta.Import(bExternal, lFIRHeaderLen, 2, iFPType, iFPDataSize, vFPData)
@@ -211,7 +211,7 @@ Module NSDK
     End Function
 
     'ejecuta Hamster Vigilante
-    Public Function NDSK_GetHuellaHV(ByVal vMinutiae1 As Integer, ByVal vMinutiae2 As Integer) As Byte
+    Public Function NDSK_GetHuellaHV(ByRef vMinutiae1 As Integer, ByRef vMinutiae2 As Integer) As Byte
         Dim Texto, sFingerID As String
         NDSK_GetHuellaHV = False
         objDevice.Open(255)

@@ -119,6 +119,8 @@ Partial Public Class configuracion
             Form1.gestion_de_error(err.ToString)
             start_Up = err.Message.ToString
 
+        Finally
+            If folderRegistry IsNot Nothing Then folderRegistry.Close()
         End Try
 
     End Function
@@ -486,12 +488,12 @@ Partial Public Class configuracion
 
         If CheckBox8.Checked = True Then
             My.Settings.cierre_Auto_inci = "1"
-            ' The local setting and configuration entry 7 are written together so both stores hold
+            ' The local setting and configuration entry 8 are written together so both stores hold
             ' the same "1" or "0".
-            Form1.UPDATE_CONFIGURACION("1", 7)
+            Form1.UPDATE_CONFIGURACION("1", 8)
         Else
             My.Settings.cierre_Auto_inci = "0"
-            Form1.UPDATE_CONFIGURACION("0", 7)
+            Form1.UPDATE_CONFIGURACION("0", 8)
         End If
         
         My.Settings.Save()
@@ -678,6 +680,8 @@ Partial Public Class configuracion
             objWriter.WriteLine(Now.ToString + " Error en sacar empleados automaticamente: " + ex.ToString)
             objWriter.Flush()
             objWriter.Close()
+        Finally
+            If Form1.DBCon3 IsNot Nothing Then Form1.DBCon3.Close()
         End Try
 
     End Sub

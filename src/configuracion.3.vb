@@ -167,10 +167,10 @@ Partial Public Class configuracion
 
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, STX, "")
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, LineFeed, "")
-        temp_ddd_rec_1 = Replace(temp_ddd_rec_1, Chr(10), "")
+        temp_ddd_rec_1 = Replace(temp_ddd_rec_1, CR, "")
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, DC1, "")
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, " ", "")
-        If Len(temp_ddd_rec_1) >= Int(My.Settings.tam_tarj) Then
+        If Len(temp_ddd_rec_1) >= Val(My.Settings.tam_tarj) Then
             ddd_recib_1 = temp_ddd_rec_1
             ddd_recib_1 = ddd_recib_1.Trim
             temp_ddd_rec_1 = ""

@@ -246,15 +246,19 @@ Partial Public Class listfich
         e.Graphics.DrawString("Informe Generado por VELTEVIK Retail el dia: " & Now.ToString & " - Filtro de busqueda desde el " & fechalistados1.Text & " hasta el " & fechalistados2.Text, font, Brushes.Black, 10, 1140)
         ypos += font.GetHeight(e.Graphics)
         ypos += alt
-        ' A page that filled down to 1100 asks for another page. PrintPage is then called again
-        ' and continues from f.
-        If ypos >= 1100 Then
+        ' A page that stopped at 1100 with rows left asks for another page. PrintPage is then
+        ' called again and continues from f.
+        If f < Filas Then
             e.HasMorePages = True
         Else
 
 
             e.HasMorePages = False
         End If
+        font.Dispose()
+        font1.Dispose()
+        font2.Dispose()
+        imagen1.Dispose()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click

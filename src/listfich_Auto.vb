@@ -290,13 +290,17 @@ Public Class listfich_Auto
         yPos += espacioE
 
 
-        ' A page that reached the 1100 limit asks for another page. Print keeps calling
-        ' prt_PrintPage until this is False.
-        If (yPos >= 1100) Then
+        ' A page that reached the 1100 limit with rows left asks for another page. Print keeps
+        ' calling prt_PrintPage until this is False.
+        If (f < Filas) Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
         End If
+        fuente18.Dispose()
+        fuente8.Dispose()
+        fuente10.Dispose()
+        Img.Dispose()
 
     End Sub
 

@@ -11,7 +11,7 @@ Public Class listusu
 
     ''' <summary>
     ''' Loads the employee's row. The combos must be filled first (llenardepartamentos,
-    ''' llenarseccioneslistado, llenarnumhorariosalta), because their positions are the stored numbers.
+    ''' llenarseccioneslistado, llenarnumhorariosalta), because their items start with the stored numbers.
     ''' </summary>
     Public Sub cargar(ByVal id As String)
         Dim imagen As Object = DBNull.Value
@@ -38,9 +38,9 @@ Public Class listusu
             ANACIMIENTO.Text = reader!ANACIMIENTO & ""
             CARGO.Text = reader!CARGO & ""
             INFOEXTRA.Text = reader!INFOEXTRA & ""
-            horario.SelectedIndex = Val(reader!HORARIO & "")
-            departamento.SelectedIndex = Val(reader!DEPARTAMENTO & "")
-            seccion.SelectedIndex = Val(reader!seccion & "")
+            horario.SelectedIndex = horario.FindStringExact(Val(reader!HORARIO & ""))
+            departamento.SelectedIndex = departamento.FindString(Val(reader!DEPARTAMENTO & "") & " - ")
+            seccion.SelectedIndex = seccion.FindString(Val(reader!seccion & "") & " - ")
             Activo.Checked = (Val(reader!activo & "") = 1)
             ' UserFIR is read back as ASCII text when the column holds bytes, as
             ' pasar_huella_de_mysql_a_db_nitgen does.

@@ -99,15 +99,15 @@ Public Class secciones
             While reader.Read()
                 Try
                     codseccionn.Text = reader.Item("ID")
-                    ' The department number is used directly as the combo position, so the depsecn
-                    ' items must be in department-number order. A value out of range throws, and
-                    ' the error is logged and shown.
-                    depsecn.SelectedIndex = Val(reader.Item("ndepartamento"))
+                    ' The item that starts with the department number is chosen; with none,
+                    ' nothing is selected.
+                    depsecn.SelectedIndex = depsecn.FindString(Val(reader.Item("ndepartamento")) & " - ")
                     descseccionn.Text = reader.Item("seccion")
                     guarsec.Enabled = True
                 Catch ex As Exception
                     Form1.gestion_de_error(ex.ToString)
                     MessageBox.Show(ex.Message)
+                    Form1.DBCon.Close()
                     Return
                 End Try
 
@@ -151,12 +151,13 @@ Public Class secciones
             While reader.Read()
                 Try
                     codseccionn.Text = reader.Item("ID")
-                    depsecn.SelectedIndex = Val(reader.Item("ndepartamento"))
+                    depsecn.SelectedIndex = depsecn.FindString(Val(reader.Item("ndepartamento")) & " - ")
                     descseccionn.Text = reader.Item("seccion")
                     guarsec.Enabled = True
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
                     Form1.gestion_de_error(ex.ToString)
+                    Form1.DBCon.Close()
                     Return
                 End Try
 
@@ -193,12 +194,13 @@ Public Class secciones
             While reader.Read()
                 Try
                     codseccionn.Text = reader.Item("ID")
-                    depsecn.SelectedIndex = Val(reader.Item("ndepartamento"))
+                    depsecn.SelectedIndex = depsecn.FindString(Val(reader.Item("ndepartamento")) & " - ")
                     descseccionn.Text = reader.Item("seccion")
                     guarsec.Enabled = True
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
                     Form1.gestion_de_error(ex.ToString)
+                    Form1.DBCon.Close()
                     Return
                 End Try
             End While
@@ -270,12 +272,13 @@ Public Class secciones
             While reader.Read()
                 Try
                     codseccionn.Text = reader.Item("ID")
-                    depsecn.SelectedIndex = Val(reader.Item("ndepartamento"))
+                    depsecn.SelectedIndex = depsecn.FindString(Val(reader.Item("ndepartamento")) & " - ")
                     descseccionn.Text = reader.Item("seccion")
                     guarsec.Enabled = True
                 Catch ex As Exception
                     Form1.gestion_de_error(ex.ToString)
                     MessageBox.Show(ex.Message)
+                    Form1.DBCon.Close()
                     Return
                 End Try
 

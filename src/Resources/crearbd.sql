@@ -117,7 +117,7 @@ INSERT INTO `Tipos_Incidencia` (`id`, `descripcion`) VALUES
   (6, 'Reunión'), (7, 'Gestiones'), (8, 'Baja'), (9, 'Otros');
 
 -- 4 database version (upgrade chain start), 5 normal hour price, 6 extra hour price,
--- 7 administrator code / automatic close of incidents, 9 user code,
+-- 7 administrator code, 8 automatic close of incidents, 9 user code,
 -- 10 user access to manual clocking, 26 last unknown contactless card.
 INSERT INTO `CONFIGURACION` (`id`, `valor`) VALUES
-  (4, '1.12'), (5, '0'), (6, '0'), (7, '0'), (9, '0'), (10, '0'), (26, '');
+  (4, '1.12'), (5, '0'), (6, '0'), (7, '0'), (8, '0'), (9, '0'), (10, '0'), (26, '');

@@ -73,6 +73,44 @@ Public Class Empleados
     End Sub
 
     <Fact>
+    Sub J17e_departamento_seccion_y_horario_se_guardan_por_su_id()
+        Semilla()
+        ' A department with its section, and a schedule, whose ids skip one, as after a deletion.
+        Dim dep = CInt(Valor("SELECT MAX(id) FROM DEPARTAMENTOS")) + 2
+        Valor("INSERT INTO DEPARTAMENTOS(id, descripcion) VALUES(@p0, 'Almacen17e')", dep)
+        Valor("INSERT INTO secciones(ndepartamento, seccion) VALUES(@p0, 'Carga17e')", dep)
+        Dim sec = CInt(Valor("SELECT MAX(id) FROM secciones"))
+        Dim hor = CInt(Valor("SELECT MAX(id) FROM Horarios")) + 2
+        Valor("INSERT INTO Horarios(id) VALUES(@p0)", hor)
+        Dim listadas = ""
+        EnUI(Sub()
+                 Responder("altausuario", Sub(f)
+                                                 With Forms.altausuario
+                                                     .nombrealta.Text = "Rosa17e"
+                                                     .departamentoALTA.SelectedItem = dep & " - Almacen17e"
+                                                     listadas = String.Join("|", .seccionalta.Items.Cast(Of Object).Skip(1))
+                                                     .seccionalta.SelectedIndex = .seccionalta.Items.Count - 1
+                                                     .horarioALTA.SelectedItem = hor
+                                                     .Button1.PerformClick()
+                                                     .Button2.PerformClick()
+                                                     If .Visible Then .Button3.PerformClick()
+                                                 End With
+                                             End Sub, Sub() Forms.Form1.ToolStripButton2.PerformClick())
+             End Sub)
+        Assert.Equal(sec & " - Carga17e", listadas)
+        Dim guardado = dep & "|" & sec & "|" & hor
+        Assert.Equal(guardado, Valor("SELECT CONCAT_WS('|', departamento, seccion, horario) FROM USUARIOS WHERE nombre = 'Rosa17e'"))
+        ' Opened and saved again in listusu, the same items are shown and the same ids kept.
+        Dim mostrado = ""
+        EnFicha(CInt(Valor("SELECT id FROM USUARIOS WHERE nombre = 'Rosa17e'")), Sub(l)
+                                                                                   mostrado = l.departamento.Text & "|" & l.seccion.Text & "|" & l.horario.Text
+                                                                                   l.modi.PerformClick()
+                                                                               End Sub)
+        Assert.Equal(dep & " - Almacen17e|" & sec & " - Carga17e|" & hor, mostrado)
+        Assert.Equal(guardado, Valor("SELECT CONCAT_WS('|', departamento, seccion, horario) FROM USUARIOS WHERE nombre = 'Rosa17e'"))
+    End Sub
+
+    <Fact>
     Sub J18_listado_busca_por_nombre_y_abre_el_empleado()
         Dim id = AltaEmpleado("Fermin18", "1801")
         Dim conhuella = AltaEmpleado("Gema18", "1802", "gema18-indice")
@@ -191,6 +229,8 @@ Public Class Empleados
                                                               secciones = .seccion.Items.Count
                                                               .seccion.SelectedIndex = 1
                                                               .horario.SelectedIndex = 1
+                                                              ' A second click on Importar while the import runs (its loop lets clicks through).
+                                                              f.BeginInvoke(Sub() .Button2.PerformClick())
                                                               .Button2.PerformClick()
                                                               .Button3.PerformClick()
                                                           End With
@@ -200,6 +240,7 @@ Public Class Empleados
              End Sub)
         Assert.True(secciones > 1)
         Assert.Equal("Importacion finalizada", Mensajes.Last())
+        Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM USUARIOS WHERE nombre = 'Nuria20'")))
         Assert.Equal("Importada|2001|1|1|1|1|0", Valor("SELECT CONCAT_WS('|', apellidos, n_tarjeta, departamento, seccion, horario, activo, huella_tomada) FROM USUARIOS WHERE nombre = 'Nuria20'"))
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM USUARIOS WHERE apellidos = 'SinNombre20'")))
     End Sub

@@ -106,6 +106,26 @@ Public Class Estructura
     End Sub
 
     <Fact>
+    Sub J22c_seccion_de_un_departamento_con_id_salteado()
+        Semilla()
+        Dim dep = CInt(Valor("SELECT MAX(id) FROM DEPARTAMENTOS")) + 2, nombre = Unico("Sec"), enGrid = False
+        Valor("INSERT INTO DEPARTAMENTOS(id, descripcion) VALUES(@p0, 'Salteado22c')", dep)
+        EnUI(Sub()
+                 Responder("secciones", Sub(f)
+                                               With Forms.secciones
+                                                   .depsec.SelectedItem = dep & " - Salteado22c"
+                                                   .descseccion.Text = nombre
+                                                   .Button1.PerformClick()
+                                                   enGrid = .DataGrid3.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells("seccion").Value) = nombre)
+                                                   .Button2.PerformClick()
+                                               End With
+                                           End Sub, Sub() Forms.Form1.ToolStripButton6.PerformClick())
+             End Sub)
+        Assert.Equal(dep, CInt(Valor("SELECT ndepartamento FROM secciones WHERE seccion = @p0", nombre)))
+        Assert.True(enGrid)
+    End Sub
+
+    <Fact>
     Sub J23_horario_nuevo_y_cambiado()
         Dim numero = "", cargado = ""
         EnUI(Sub()

@@ -68,6 +68,37 @@ Public Class Fichajes
         Assert.Equal("Salida", Ultimo(id, "ES"))
         Assert.Equal(hora - TimeSpan.Parse("00:01"), TimeSpan.Parse(Ultimo(id, "anticipo")))
         Assert.Equal(TimeSpan.Zero, TimeSpan.Parse(Ultimo(id, "retraso")))
+        ' An entry after the second shift has ended is out of schedule: nothing is carried over from the exit.
+        DarHorario(id, "00:00", "00:01", "00:01", "00:02")
+        PonerDedo("tardon7-indice")
+        EnUI(Sub() Forms.Form1.Button1.PerformClick())
+        Assert.Equal("Entrada", Ultimo(id, "ES"))
+        Assert.Equal(TimeSpan.Zero, TimeSpan.Parse(Ultimo(id, "anticipo")))
+        Assert.Equal(TimeSpan.Zero, TimeSpan.Parse(Ultimo(id, "retraso")))
+    End Sub
+
+    <Fact>
+    Sub J7e_con_el_mes_delante_en_la_configuracion_regional_usa_el_horario_de_hoy()
+        ' Today's columns (Monday first) start at 00:00, every other day's at 23:58: only today's gives retraso.
+        Dim id = AltaEmpleado("Regional7", "7006", "regional7-indice")
+        Dim hoy = "lmxjvsd"(Weekday(Today, FirstDayOfWeek.Monday) - 1)
+        Dim dias = "lmxjvsd".Select(Function(d) d & "he1," & d & "hs1," & d & "he2," & d & "hs2," & d & "l")
+        Dim valores = "lmxjvsd".Select(Function(d) If(d = hoy, "'00:00'", "'23:58'") & ",'23:59','23:59','23:59','1'")
+        Valor("INSERT INTO Horarios(" & String.Join(",", dias) & ") VALUES(" & String.Join(",", valores) & ")")
+        Valor("UPDATE USUARIOS SET HORARIO = (SELECT MAX(id) FROM Horarios) WHERE id = @p0", id)
+        Dim eeuu = Globalization.CultureInfo.GetCultureInfo("en-US")
+        PonerDedo("regional7-indice")
+        EnUI(Sub()
+                 Dim antes = Threading.Thread.CurrentThread.CurrentCulture
+                 Threading.Thread.CurrentThread.CurrentCulture = eeuu
+                 Try
+                     Forms.Form1.Button1.PerformClick()
+                 Finally
+                     Threading.Thread.CurrentThread.CurrentCulture = antes
+                 End Try
+             End Sub)
+        Assert.Equal("Entrada", Ultimo(id, "ES"))
+        Assert.True(Date.Parse(Ultimo(id, "retraso"), eeuu).TimeOfDay > TimeSpan.Zero, Ultimo(id, "retraso"))
     End Sub
 
     <Fact>
@@ -122,6 +153,28 @@ Public Class Fichajes
         Assert.True(IO.File.Exists(IO.Path.Combine(Carpeta, "orden_entrada")))
         Assert.True(IO.File.Exists(IO.Path.Combine(Carpeta, "orden_salida")))
         Assert.Equal("Salida", Ultimo(id, "ES"))
+    End Sub
+
+    <Fact>
+    Sub J7f_la_bienvenida_muestra_vacios_los_datos_nulos_tras_otro_empleado()
+        AltaEmpleado("Visto7e", "7004", "visto7e-indice")
+        Dim id = AltaEmpleado("Nulos7e", "7005", "nulos7e-indice")
+        Valor("UPDATE USUARIOS SET apellidos = NULL, telefono = NULL, n_tarjeta = NULL WHERE id = @p0", id)
+        Dim vistos As New List(Of String)
+        EnUI(Sub()
+                 Forms.configuracion.CheckBox4.Checked = True
+                 Respuestas("bienv") = Sub(f)
+                                           vistos.Add(Forms.bienv.nombre.Text & "|" & Forms.bienv.apellidos.Text & "|" & Forms.bienv.n_tarjeta.Text)
+                                           f.Close()
+                                       End Sub
+                 For Each dedo In {"visto7e-indice", "nulos7e-indice"}
+                     PonerDedo(dedo)
+                     Forms.Form1.Button1.PerformClick()
+                 Next
+                 Respuestas.Remove("bienv")
+                 Forms.configuracion.CheckBox4.Checked = False
+             End Sub)
+        Assert.Equal({"Visto7e|Prueba|7004", "Nulos7e||"}, vistos)
     End Sub
 
     <Fact>
@@ -265,6 +318,26 @@ Public Class Fichajes
              End Sub)
         leer("11001", "")
         Assert.Equal("Entrada", Ultimo(id, "ES"))
+        ' A reader that sends a frame in pieces, its CR after the number was taken: the next number comes whole.
+        Dim llega = Sub(datos As String) EnUI(Sub() Forms.configuracion.DATA_RECI_3(datos))
+        EnUI(Sub() Forms.configuracion.reclamado = "alta")
+        llega(ChrW(2) & "44004")
+        Threading.Thread.Sleep(1500)
+        llega(vbCr)
+        llega(ChrW(2) & "5500")
+        llega("5" & vbCr)
+        Threading.Thread.Sleep(1500)
+        EnUI(Sub() Assert.Equal("55005", Forms.altausuario.n_tarjeta.Text))
+        ' With the card size saved empty, whole frames are still read.
+        EnUI(Sub()
+                 Respuestas("configuracion") = Sub(f)
+                                                   Forms.configuracion.tam_tarj.Text = ""
+                                                   Forms.configuracion.Button53.PerformClick()
+                                                   Forms.configuracion.Button1.PerformClick()
+                                               End Sub
+                 Forms.Form1.ToolStripButton16.PerformClick()
+                 Respuestas("configuracion") = ajustes
+             End Sub)
         leer("22002", "alta")
         leer("33003", "list")
         EnUI(Sub()

@@ -191,8 +191,9 @@ Public Class Incidencias
     Sub J15b_limitada_a_un_departamento_solo_saca_a_los_de_ese_departamento()
         Dim fuera = AltaEmpleado("Jacinto", "1502", "jacinto-indice")
         Dim dentro = AltaEmpleado("Jimena", "1503", "jimena-indice")
-        Valor("INSERT INTO DEPARTAMENTOS(descripcion) VALUES('Almacen J15b')")
-        Dim dep = CStr(Valor("SELECT MAX(id) FROM DEPARTAMENTOS"))
+        ' Its id skips one, as after a deletion; the settings window opens again with it stored.
+        Dim dep = CStr(CInt(Valor("SELECT MAX(id) FROM DEPARTAMENTOS")) + 2)
+        Valor("INSERT INTO DEPARTAMENTOS(id, descripcion) VALUES(@p0, 'Almacen J15b')", dep)
         Valor("UPDATE USUARIOS SET departamento = @p0 WHERE id = @p1", dep, fuera)
         Fichar("jacinto-indice")
         Fichar("jimena-indice")

@@ -97,6 +97,10 @@ Public Class Informes
                       Assert.Equal("127,5", .imphn.Text)
                       Assert.Equal("3,33", .imphe.Text)
                       Assert.Contains(" Total horas trabajadas Pares28 Prueba;;;;;;12:45:00;12:00:00;00:45:00", String.Join(vbLf, Exportar(.Button2, "J28-" & id)))
+                      ' A quarter of an hour short of the contract: the extra hours are negative.
+                      .n_hora.Text = "13:00:00"
+                      .Button1.PerformClick()
+                      Assert.Equal("-00:15:00", Filas(.DataGrid4, "Horas_Extra").Last())
                       .Button3.PerformClick()
                       .Button5.PerformClick()
                       Assert.False(f.Visible)
@@ -134,14 +138,62 @@ Public Class Informes
     End Sub
 
     <Fact>
+    Sub J28c_por_departamento_totales_de_todos_y_de_mas_de_un_mes()
+        Dim dia = AltaEmpleado("Meses28", "28007")
+        Dim noche = AltaEmpleado("Nocturno28", "28008")
+        Dim departamento = NuevoDepartamento("Totales28", dia, noche)
+        ' 120 days of 12 hours: the first with 10 min lost and 20 min added, the second with none recorded (NULL).
+        For d = 0 To 119
+            Dim fecha = New Date(2032, 3, 1).AddDays(d).ToString("yyyy-MM-dd")
+            Dim nada = If(d = 1, Nothing, "0:00:00")
+            Fichaje(dia, fecha, "8:00:00", "Entrada", If(d = 0, "0:10:00", nada), nada)
+            Fichaje(dia, fecha, "20:00:00", "Salida", nada, If(d = 0, "0:20:00", nada))
+        Next
+        Fichaje(noche, "2032-03-01", "22:00:00", "Entrada")
+        Fichaje(noche, "2032-03-02", "6:15:00", "Salida")
+        Dim precios As String() = Nothing
+        EnUI(Sub() precios = {Forms.configuracion.phn.Text, Forms.configuracion.phe.Text})
+        Abrir("fichemp", Function() Forms.Form1.ToolStripButton8,
+              Sub(f)
+                  With Forms.fichemp
+                      Forms.configuracion.phn.Text = "10"
+                      Forms.configuracion.phe.Text = "20"
+                      .MC1.SetDate(New Date(2032, 3, 1))
+                      .MC2.SetDate(New Date(2032, 6, 28))
+                      .departamento.SelectedIndex = .departamento.FindStringExact(departamento)
+                      .n_hora.Text = "08:00:00"
+                      .Button1.PerformClick()
+                      Assert.Equal({" Total horas trabajadas Meses28 Prueba 1440:00:00", " Total horas trabajadas Nocturno28 Prueba 08:15:00"},
+                                   Filas(.DataGrid4, "usuario", "Total_Horas_Trabajadas").Where(Function(t) t.StartsWith(" Total")))
+                      ' The labels and the pay cover both employees.
+                      Assert.Equal("Total Horas Trabajadas : 1448:15:00", .thoras.Text)
+                      Assert.Equal("Total Horas Perdidas del Horario: 00:10:00", .tretraso.Text)
+                      Assert.Equal("Total Horas Añadidas al Horario: 00:20:00", .tanticipo.Text)
+                      ' 10 x 1448 h 15 min; 20 x (20 min added - 10 min lost).
+                      Assert.Equal("14482,5", .imphn.Text)
+                      Assert.Equal("3,33", .imphe.Text)
+                  End With
+              End Sub)
+        EnUI(Sub()
+                 Forms.configuracion.phn.Text = precios(0)
+                 Forms.configuracion.phe.Text = precios(1)
+             End Sub)
+    End Sub
+
+    <Fact>
     Sub J29_total_de_horas_e_importe_por_empleado()
         Dim id = AltaEmpleado("Total29", "29001")
+        Dim sigue = AltaEmpleado("Sigue29", "29002")
         Fichaje(id, "2031-03-03", "8:00:00", "Entrada")
         Fichaje(id, "2031-03-03", "10:00:00", "Salida")
         Fichaje(id, "2031-03-03", "10:30:00", "Entrada")
         Fichaje(id, "2031-03-03", "12:30:00", "Salida")
         Fichaje(id, "2031-03-04", "22:00:00", "Entrada")
         Fichaje(id, "2031-03-05", "6:15:00", "Salida")
+        ' The next employee's first clocking in the range closes a shift begun before it.
+        Fichaje(sigue, "2031-03-05", "8:00:00", "Salida")
+        Fichaje(sigue, "2031-03-05", "9:00:00", "Entrada")
+        Fichaje(sigue, "2031-03-05", "10:30:00", "Salida")
         Dim precio As String = Nothing
         EnUI(Sub() precio = Forms.configuracion.phn.Text)
         Abrir("fichtotal", Function() Forms.Form1.ToolStripButton9,
@@ -151,7 +203,10 @@ Public Class Informes
                       .MC1.SetDate(New Date(2031, 3, 3))
                       .MC2.SetDate(New Date(2031, 3, 5))
                       .Button1.PerformClick()
-                      Assert.Contains(id & " Total29 2031-03-03 2031-03-05 12:15:00 122,5", Filas(.DataGrid4, "Codusuario", "Usuario", "Fecha_Inicio", "Fecha_Fin", "Horas_Trabajadas", "Importe_Horas"))
+                      Dim total = Filas(.DataGrid4, "Codusuario", "Usuario", "Fecha_Inicio", "Fecha_Fin", "Horas_Trabajadas", "Importe_Horas")
+                      Assert.Contains(id & " Total29 2031-03-03 2031-03-05 12:15:00 122,5", total)
+                      ' That clock-out is not paired with Total29's clock-in.
+                      Assert.Contains(sigue & " Sigue29 2031-03-03 2031-03-05 01:30:00 15", total)
                       .Button5.PerformClick()
                       Assert.False(f.Visible)
                   End With
@@ -164,6 +219,8 @@ Public Class Informes
         Dim id = AltaEmpleado("Inci30", "30001")
         Valor("INSERT INTO incidencias(codusuario, usuario, fecha, hora_inicio, hora_final, incidencia, nombre_incidencia) VALUES(@p0, 'Inci30 Prueba', '2031-04-07', '9:00:00', '10:45:00', '1', 'Médico')", CStr(id))
         Valor("INSERT INTO incidencias(codusuario, usuario, fecha, hora_inicio, hora_final, incidencia, nombre_incidencia) VALUES(@p0, 'Inci30 Prueba', '2031-04-08', '11:00:00', '', '3', 'Comida')", CStr(id))
+        Valor("INSERT INTO incidencias(codusuario, usuario, fecha, hora_inicio, hora_final, incidencia, nombre_incidencia) VALUES(@p0, 'Inci30 Prueba', '2031-04-14', '8:00:00', '23:00:00', '2', 'Baja')", CStr(id))
+        Valor("INSERT INTO incidencias(codusuario, usuario, fecha, hora_inicio, hora_final, incidencia, nombre_incidencia) VALUES(@p0, 'Inci30 Prueba', '2031-04-15', '21:00:00', '8:00:00', '2', 'Baja')", CStr(id))
         Abrir("Listadoinci", Function() Forms.Form1.ToolStripButton12,
               Sub(f)
                   With Forms.Listadoinci
@@ -174,6 +231,12 @@ Public Class Informes
                       Assert.Equal({"07/04/2031 Médico 9:00:00 10:45:00 1:45:00", "08/04/2031 Comida 11:00:00 Abierta ---"},
                                    Filas(.DataGrid4, "fecha", "nombre_incidencia", "Entrada", "Salida", "Horas_de_Incidencia"))
                       Assert.Equal("Total Horas en Incidencias: 1:45:00", .thoras.Text)
+                      ' The second incident goes past midnight; together they pass a day.
+                      .MC1.SetDate(New Date(2031, 4, 14))
+                      .MC2.SetDate(New Date(2031, 4, 15))
+                      .Button1.PerformClick()
+                      Assert.Equal({"15:00:00", "11:00:00"}, Filas(.DataGrid4, "Horas_de_Incidencia"))
+                      Assert.Equal("Total Horas en Incidencias: 26:00:00", .thoras.Text)
                       .Button5.PerformClick()
                   End With
               End Sub)

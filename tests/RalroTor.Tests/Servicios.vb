@@ -145,6 +145,13 @@ Public Class Servicios
                                      Forms.Form1.revisar_Actualizacion()
                                      Assert.False(Forms.Form1.P_Act.Visible)
                                  End Sub)
+                            ' A version with a letter, as the program's own "2.01J", is read by its digits.
+                            Valor("UPDATE velnenix_interna.versiones_software SET version = '2.03.09J' WHERE id = 1")
+                            EnUI(Sub()
+                                     Forms.Form1.revisar_Actualizacion()
+                                     Assert.True(Forms.Form1.P_Act.Visible)
+                                     Assert.Equal("2.03.09J", Forms.Actualizacion.ver.Text)
+                                 End Sub)
                         End Sub)
         Finally
             Valor("UPDATE velnenix_interna.versiones_software SET version = '2.03.08', mejoras = 'Version actual.' WHERE id = 1")

@@ -110,11 +110,35 @@ Public Class Ventana
              End Sub)
         Assert.Equal("adm-j3", Valor("SELECT valor FROM CONFIGURACION WHERE id = 7"))
         Assert.Equal("usu-j3", Valor("SELECT valor FROM CONFIGURACION WHERE id = 9"))
+        ' The automatic close of incidents has an entry of its own: ticking it keeps the admin code.
+        EnUI(Sub() EnAjustes(Sub() Forms.configuracion.CheckBox8.Checked = True))
+        Assert.Equal("adm-j3", Valor("SELECT valor FROM CONFIGURACION WHERE id = 7"))
+        Assert.Equal("1", Valor("SELECT valor FROM CONFIGURACION WHERE id = 8"))
+        EnUI(Sub() EnAjustes(Sub() Forms.configuracion.CheckBox8.Checked = False))
         Assert.Equal("adm-j3", Descifrar("coda.dp"))
         Assert.Equal("usu-j3", Descifrar("codu.dp"))
         Assert.Equal("1", Descifrar("iden.dp"))
         EnUI(Sub() EnAjustes(Sub() Forms.configuracion.CheckBox1.Checked = False))
         Assert.Equal("0", Descifrar("iden.dp"))
+    End Sub
+
+    <Fact>
+    Sub J3b_un_codigo_mas_corto_que_el_anterior_queda_entero_en_su_fichero()
+        EnUI(Sub()
+                 For Each codigo In {"codigo-largo-j3b", "j3b"}
+                     EnAjustes(Sub() Forms.configuracion.Button2.PerformClick())
+                     With Forms.Form1
+                         .pwa1.Text = "a" & codigo
+                         .pwa2.Text = "a" & codigo
+                         .pwy1.Text = "u" & codigo
+                         .pwu2.Text = "u" & codigo
+                         .Button4.PerformClick()
+                         Assert.False(.GroupBox3.Visible)
+                     End With
+                 Next
+             End Sub)
+        Assert.Equal("aj3b", Descifrar("coda.dp"))
+        Assert.Equal("uj3b", Descifrar("codu.dp"))
     End Sub
     <Fact>
     Sub J4_cada_bandera_y_la_configuracion_cambian_el_idioma_de_todas_las_ventanas_y_lo_guardan()
