@@ -35,6 +35,20 @@ Public Class Informes
         Return IO.File.ReadAllLines(IO.Path.Combine(Carpeta, "c:\Informes\Informe - " & nombre & ".csv"))
     End Function
 
+    ''' <summary>Sets the hour prices (configuracion phn 10, phe 20) and returns what puts the earlier ones back.</summary>
+    Private Shared Function Precios() As Action
+        Dim antes As String() = Nothing
+        EnUI(Sub()
+                 antes = {Forms.configuracion.phn.Text, Forms.configuracion.phe.Text}
+                 Forms.configuracion.phn.Text = "10"
+                 Forms.configuracion.phe.Text = "20"
+             End Sub)
+        Return Sub() EnUI(Sub()
+                              Forms.configuracion.phn.Text = antes(0)
+                              Forms.configuracion.phe.Text = antes(1)
+                          End Sub)
+    End Function
+
     Private Shared Function NuevoDepartamento(ByVal nombre As String, ByVal ParamArray empleados() As Integer) As String
         Valor("INSERT INTO DEPARTAMENTOS(descripcion) VALUES(@p0)", nombre)
         Dim dep = CStr(Valor("SELECT MAX(id) FROM DEPARTAMENTOS"))
@@ -76,13 +90,10 @@ Public Class Informes
         Fichaje(id, "2031-02-03", "12:30:00", "Salida", "0:00:00", "0:20:00")
         Fichaje(id, "2031-02-04", "9:00:00", "Entrada")
         Fichaje(id, "2031-02-04", "17:15:00", "Salida")
-        Dim precios As String() = Nothing
-        EnUI(Sub() precios = {Forms.configuracion.phn.Text, Forms.configuracion.phe.Text})
+        Dim restaurar = Precios()
         Abrir("fichemp", Function() Forms.Form1.ToolStripButton8,
               Sub(f)
                   With Forms.fichemp
-                      Forms.configuracion.phn.Text = "10"
-                      Forms.configuracion.phe.Text = "20"
                       .MC1.SetDate(New Date(2031, 2, 3))
                       .MC2.SetDate(New Date(2031, 2, 4))
                       .usuariosempa.SelectedIndex = .usuariosempa.FindString(id & " - ")
@@ -106,10 +117,7 @@ Public Class Informes
                       Assert.False(f.Visible)
                   End With
               End Sub)
-        EnUI(Sub()
-                 Forms.configuracion.phn.Text = precios(0)
-                 Forms.configuracion.phe.Text = precios(1)
-             End Sub)
+        restaurar()
     End Sub
 
     <Fact>
@@ -151,13 +159,10 @@ Public Class Informes
         Next
         Fichaje(noche, "2032-03-01", "22:00:00", "Entrada")
         Fichaje(noche, "2032-03-02", "6:15:00", "Salida")
-        Dim precios As String() = Nothing
-        EnUI(Sub() precios = {Forms.configuracion.phn.Text, Forms.configuracion.phe.Text})
+        Dim restaurar = Precios()
         Abrir("fichemp", Function() Forms.Form1.ToolStripButton8,
               Sub(f)
                   With Forms.fichemp
-                      Forms.configuracion.phn.Text = "10"
-                      Forms.configuracion.phe.Text = "20"
                       .MC1.SetDate(New Date(2032, 3, 1))
                       .MC2.SetDate(New Date(2032, 6, 28))
                       .departamento.SelectedIndex = .departamento.FindStringExact(departamento)
@@ -174,10 +179,7 @@ Public Class Informes
                       Assert.Equal("3,33", .imphe.Text)
                   End With
               End Sub)
-        EnUI(Sub()
-                 Forms.configuracion.phn.Text = precios(0)
-                 Forms.configuracion.phe.Text = precios(1)
-             End Sub)
+        restaurar()
     End Sub
 
     <Fact>
@@ -194,12 +196,10 @@ Public Class Informes
         Fichaje(sigue, "2031-03-05", "8:00:00", "Salida")
         Fichaje(sigue, "2031-03-05", "9:00:00", "Entrada")
         Fichaje(sigue, "2031-03-05", "10:30:00", "Salida")
-        Dim precio As String = Nothing
-        EnUI(Sub() precio = Forms.configuracion.phn.Text)
+        Dim restaurar = Precios()
         Abrir("fichtotal", Function() Forms.Form1.ToolStripButton9,
               Sub(f)
                   With Forms.fichtotal
-                      Forms.configuracion.phn.Text = "10"
                       .MC1.SetDate(New Date(2031, 3, 3))
                       .MC2.SetDate(New Date(2031, 3, 5))
                       .Button1.PerformClick()
@@ -211,7 +211,7 @@ Public Class Informes
                       Assert.False(f.Visible)
                   End With
               End Sub)
-        EnUI(Sub() Forms.configuracion.phn.Text = precio)
+        restaurar()
     End Sub
 
     <Fact>
