@@ -1,5 +1,5 @@
 ''' <summary>
-''' Registration window. Form1 fills every field before showing it (Form1.5.vb, VolumeSerialNumber);
+''' Registration window. Form1 fills every field before showing it (Form1.Arranque.vb, VolumeSerialNumber);
 ''' Label9 holds the serial the licence check expects and stays hidden.
 ''' </summary>
 Public Class registro

@@ -1,6 +1,7 @@
 #!/bin/sh
 # Local FTP server standing in for the web-mode FTP server the program sends and fetches its
-# fingerprint store through (rut_ftp / usu_ftp / pass_ftp: src/Form1.2.vb:222, src/Form1.10.vb:124).
+# fingerprint store through (rut_ftp / usu_ftp / pass_ftp: EnviarArchivoFTP in src/Form1.AlmacenHuellas.vb,
+# DescargarArchivoFTP in src/Form1.Identificacion.vb).
 # Debian's vsftpd on 127.0.0.1:21, one local user whose home folder is its FTP root, uploads allowed.
 # Usage (as root): sh stubs/ftp_local.sh USER PASSWORD [FOLDER]   (FOLDER defaults to /srv/ftp_USER)
 # Then in CrearBD (web mode): route ftp://localhost/ (ending in a slash), user USER, password PASSWORD.

@@ -1,5 +1,5 @@
 -- Stand-in for the maker's (Velnenix) internal server that the program reaches through
--- Conexion_externa (src/Form1.3.vb:459): server=www.velnenix.example, database velnenix_interna,
+-- Conexion_externa (src/Form1.FichajesTotales.vb): server=www.velnenix.example, database velnenix_interna,
 -- uid=velnenix_inter. Load it into the local MariaDB and point www.velnenix.example at 127.0.0.1
 -- (hosts file: "127.0.0.1 www.velnenix.example"):
 --     mysql -uroot -p < stubs/servidor_fabricante.sql
@@ -60,7 +60,7 @@ CREATE TABLE IF NOT EXISTS iadbdc946111b3 (
 );
 
 -- Software versions: revisar_Actualizacion reads row id 1. It holds the program's own version
--- (versiondcpr, src/Form1.5.vb:679), so no update is offered.
+-- (versiondcpr, src/Form1.Arranque.vb), so no update is offered.
 CREATE TABLE IF NOT EXISTS versiones_software (
   id INT NOT NULL PRIMARY KEY,
   software VARCHAR(100),
@@ -77,7 +77,7 @@ CREATE TABLE IF NOT EXISTS mac_anulada (
   mac VARCHAR(255)
 );
 
--- The account the program logs in with (src/Form1.3.vb:459).
+-- The account the program logs in with (src/Form1.FichajesTotales.vb).
 CREATE USER IF NOT EXISTS 'velnenix_inter'@'localhost' IDENTIFIED BY 'YOUR_PASSWORD';
 CREATE USER IF NOT EXISTS 'velnenix_inter'@'127.0.0.1' IDENTIFIED BY 'YOUR_PASSWORD';
 GRANT SELECT, INSERT, UPDATE ON velnenix_interna.* TO 'velnenix_inter'@'localhost';

@@ -1,5 +1,5 @@
 -- Base tables of the program's database as they stood before Form1_Load's upgrade chain
--- (Form1.5.vb). CONFIGURACION id 4 = '1.12' makes that chain add the later columns and tables
+-- (Form1.Arranque.vb). CONFIGURACION id 4 = '1.12' makes that chain add the later columns and tables
 -- (incidencias.nombre_incidencia, empresa, USUARIOS.N_tarjeta ... UserFIR, fichajes_erroneos,
 -- fichajes_automaticos, fichajes.Departamento) and bring the version to 1.215.
 -- CrearBD runs this file in the new database, so no database name appears here.

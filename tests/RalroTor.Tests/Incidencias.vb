@@ -227,7 +227,7 @@ Public Class Incidencias
                      Next
                      Assert.Equal("Fichaje", Forms.Form1.tipo)
                      Forms.Form1.Button12.PerformClick()
-                     ' Leaving the zone locks the toolbar (F26:891), as logging in again would unlock it.
+                     ' Leaving the zone locks the toolbar (Button12_Click), as logging in again would unlock it.
                      Forms.Form1.ToolStrip1.Enabled = True
                      Forms.Form1.ToolStripButton7.PerformClick()
                  End Sub)
