@@ -49,7 +49,7 @@ Partial Public Class Form1
                 Dim respuesta As String = ""
                 Dim uid As Integer
                 Dim cod As String
-                respuesta = NSDK.NDSK_GetHuella()
+                respuesta = NSDK.NSDK_GetHuella()
                 cod = UserIdentify(respuesta)
                 Timer3.Enabled = True
             End If
@@ -611,7 +611,7 @@ Partial Public Class Form1
         Dim respuesta As String = ""
         Dim uid As Integer
         Dim cod As String
-        respuesta = NSDK.NDSK_GetHuella()
+        respuesta = NSDK.NSDK_GetHuella()
         cod = UserIdentify(respuesta)
 
 

@@ -196,7 +196,7 @@ Partial Public Class Form1
         Dim minombre As String
         Dim hexas As String
 
-        hexas = NSDK.NDSK_GetHuella()
+        hexas = NSDK.NSDK_GetHuella()
 
 
         minombre = UserIdentify(hexas)
@@ -289,7 +289,7 @@ Partial Public Class Form1
 
         Dim hexas As String
 
-        hexas = NSDK.NDSK_GetHuella()
+        hexas = NSDK.NSDK_GetHuella()
 
         minombre = UserIdentify(hexas)
 

@@ -865,7 +865,7 @@ Partial Public Class Form1
                 Dim str, res As String
                 str = ""
 
-                str = NSDK.NDSK_GetHuella
+                str = NSDK.NSDK_GetHuella
 
                 res = UserIdentify(str)
 

@@ -572,7 +572,7 @@ Partial Public Class Form1
 
         Dim huella As String = ""
 
-        huella = NSDK.NDSK_GetHuella
+        huella = NSDK.NSDK_GetHuella
 
         Dim wer As String
         wer = UserIdentify(huella)
@@ -600,7 +600,7 @@ Partial Public Class Form1
         textcompro.Text = ""
         tipo = "Fichaje"
         Dim huella As String = ""
-        huella = NSDK.NDSK_GetHuella
+        huella = NSDK.NSDK_GetHuella
 
         Dim wer As String
         wer = UserIdentify(huella)

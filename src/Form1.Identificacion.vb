@@ -172,7 +172,7 @@ Partial Public Class Form1
     Private Sub Button2_Click(sender As Object, e As EventArgs)
         textcompro.Text = ""
         Dim pepe As String
-        pepe = UserIdentify(NSDK.NDSK_GetHuella())
+        pepe = UserIdentify(NSDK.NSDK_GetHuella())
     End Sub
     ''' <summary>
     ''' The fingerprint is matched against the loaded NBioBSP database. An empty result means no
@@ -181,7 +181,7 @@ Partial Public Class Form1
     Public Function UserIdentify(ByVal sUserFIR As String) As String
         Dim Result As String = ""
         textcompro.Text = ""
-        Result = NSDK.NDSK_IdentifyUser(sUserFIR, 5)
+        Result = NSDK.NSDK_IdentifyUser(sUserFIR, 5)
 
         If Result <> "" Then
             If DBCon IsNot Nothing Then

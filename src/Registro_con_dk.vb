@@ -63,7 +63,7 @@ Module NSDK
         NSDK_AddFIR = 0
         user_id = iUserID
         'si no existe Fingerprint, se agrega usuario. de lo contrario se alerta su existencia
-        If NDSK_IdentifyUser(sUserFIR, 5) = "" Then
+        If NSDK_IdentifyUser(sUserFIR, 5) = "" Then
             objNSearch.AddFIR(sUserFIR, user_id)
             If objNSearch.ErrorCode <> 0 Then
                 MsgBox(objNSearch.ErrorDescription & " [" & objNSearch.ErrorCode & "]")
@@ -106,8 +106,8 @@ Module NSDK
     End Function
 
     'ejecutar identify
-    Public Function NDSK_IdentifyUser(ByVal sUserFIR As String, ByVal iSecurity As String) As String
-        NDSK_IdentifyUser = ""
+    Public Function NSDK_IdentifyUser(ByVal sUserFIR As String, ByVal iSecurity As String) As String
+        NSDK_IdentifyUser = ""
         If sUserFIR <> "" Then
             objNSearch.IdentifyUser(sUserFIR, iSecurity)
             If objNSearch.ErrorCode <> 0 Then
@@ -121,13 +121,13 @@ Module NSDK
                 End If
             Else
                 ' The matched user ID comes back as text; "" always means no identification.
-                NDSK_IdentifyUser = objNSearch.UserID
+                NSDK_IdentifyUser = objNSearch.UserID
             End If
         End If
     End Function
 
     'incializa el encoding de la huella
-    Public Function NDSK_BioMaxFP2NSearchFP(ByVal sUserFP As String, ByRef sUserFIR As String) As Byte
+    Public Function NSDK_BioMaxFP2NSearchFP(ByVal sUserFP As String, ByRef sUserFIR As String) As Byte
         Dim iFPType As Long
         Dim bFPData() As Byte
         Dim vFPData As Object
@@ -135,7 +135,7 @@ Module NSDK
         Dim bExternal As Boolean
         Dim lFIRHeaderLen As Long
         Dim i As Integer
-        NDSK_BioMaxFP2NSearchFP = 0
+        NSDK_BioMaxFP2NSearchFP = 0
         ' The input is hex text, two characters per byte: 800 characters give 400 bytes (type 5),
         ' 808 give 404 bytes (type 7). Any other length returns 1 without importing.
         Select Case Len(sUserFP)
@@ -144,9 +144,9 @@ Module NSDK
         Case 808
             iFPType = 7
         Case Else
-            NDSK_BioMaxFP2NSearchFP = 1
+            NSDK_BioMaxFP2NSearchFP = 1
         End Select
-        If NDSK_BioMaxFP2NSearchFP = 0 Then
+        If NSDK_BioMaxFP2NSearchFP = 0 Then
             ' Mid is 1-based, so byte i reads characters i*2+1 and i*2+2. For example, i = 3 reads
             ' characters 7 and 8.
             ReDim bFPData(CInt(Len(sUserFP) / 2 - 1))
@@ -161,7 +161,7 @@ Module NSDK
             objFPDAta.Import(bExternal, lFIRHeaderLen, 2, iFPType, iFPDataSize, vFPData)
             If objFPDAta.ErrorCode <> 0 Then
                 Form1.ListBox1.Items.Add("Import Function Failed ! - " & objFPDAta.ErrorDescription & " [" & objFPDAta.ErrorCode & "]")
-                NDSK_BioMaxFP2NSearchFP = 2
+                NSDK_BioMaxFP2NSearchFP = 2
             Else
                 sUserFIR = objFPDAta.TextEncodeFIR
             End If
@@ -189,7 +189,7 @@ Module NSDK
         Return Texto
     End Function
 
-    Public Function NDSK_GetHuella() As String
+    Public Function NSDK_GetHuella() As String
         Dim Texto As String
         Texto = ""
         ' Capture(1) takes a single sample rather than the multi-sample enroll in NSDK_GetUserFIR.
@@ -211,9 +211,9 @@ Module NSDK
     End Function
 
     'ejecuta Hamster Vigilante
-    Public Function NDSK_GetHuellaHV(ByRef vMinutiae1 As Integer, ByRef vMinutiae2 As Integer) As Byte
+    Public Function NSDK_GetHuellaHV(ByRef vMinutiae1 As Integer, ByRef vMinutiae2 As Integer) As Byte
         Dim Texto, sFingerID As String
-        NDSK_GetHuellaHV = False
+        NSDK_GetHuellaHV = False
         objDevice.Open(255)
         objExtraction.Enroll(DBNull.Value)
         objDevice.Close(255)
@@ -226,7 +226,7 @@ Module NSDK
                 vMinutiae2 = CInt(objFPDAta.FPData(CInt(sFingerID), 1))
             End If
         Else
-            NDSK_GetHuellaHV = 1
+            NSDK_GetHuellaHV = 1
         End If
     End Function
 

@@ -279,7 +279,7 @@ Public Class Empleados
     Private Shared Function Identificar(ByVal dedo As String) As String
         PonerDedo(dedo)
         Dim encontrado As String = ""
-        EnUI(Sub() encontrado = NSDK.NDSK_IdentifyUser(NSDK.NDSK_GetHuella(), 5))
+        EnUI(Sub() encontrado = NSDK.NSDK_IdentifyUser(NSDK.NSDK_GetHuella(), 5))
         Return encontrado
     End Function
 
