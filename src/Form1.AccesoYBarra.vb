@@ -38,7 +38,6 @@ Partial Public Class Form1
 
         CancelCapture = False
         While CancelCapture <> True
-            Dim Ret As Long
             Do While objDevice.CheckFinger = 0
                 System.Windows.Forms.Application.DoEvents()
             Loop
@@ -47,10 +46,8 @@ Partial Public Class Form1
                 textcompro.Text = ""
                 tipo = "Fichaje"
                 Dim respuesta As String = ""
-                Dim uid As Integer
-                Dim cod As String
                 respuesta = NSDK.NSDK_GetHuella()
-                cod = UserIdentify(respuesta)
+                UserIdentify(respuesta)
                 Timer3.Enabled = True
             End If
         End While
@@ -609,10 +606,8 @@ Partial Public Class Form1
         textcompro.Text = ""
         tipo = "Comprobacion"
         Dim respuesta As String = ""
-        Dim uid As Integer
-        Dim cod As String
         respuesta = NSDK.NSDK_GetHuella()
-        cod = UserIdentify(respuesta)
+        UserIdentify(respuesta)
 
 
     End Sub

@@ -449,7 +449,6 @@ Partial Public Class Form1
 
         altausuario.seccionalta.SelectedIndex = 0
 
-        Dim i As Integer
     End Sub
     ''' <summary>
     ''' Same as llenarseccionesalta, for the import screen.
@@ -470,7 +469,6 @@ Partial Public Class Form1
 
         Importar_desde_excel.seccion.SelectedIndex = 0
 
-        Dim i As Integer
     End Sub
     ''' <summary>
     ''' Schedules are listed by id only; Guardaralta saves the chosen item itself. In listusu and

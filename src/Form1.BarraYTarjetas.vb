@@ -311,8 +311,8 @@ Partial Public Class Form1
         ' The reader is taken from the selected list entry. With nothing selected, the connect
         ' fails and the idle path runs.
         GroupName = ReaderList.Text
-        shareParam = CInt(SCARD_SHARE_SHARED)
-        protocolParam = CInt(SCARD_PROTOCOL_T1)
+        shareParam = SCARD_SHARE_SHARED
+        protocolParam = SCARD_PROTOCOL_T1
         rc = SCardConnect(hContext, GroupName, shareParam, protocolParam, hCard, mpf)
 
 
@@ -329,7 +329,7 @@ Partial Public Class Form1
                 ' lenr goes in as the buffer size and comes back as the UID length. response has
                 ' 13 elements, so 12 fits.
                 lenr = 12
-                rc = SCardCLGetUID(hCard, response(LBound(response)), CInt(12), lenr)
+                rc = SCardCLGetUID(hCard, response(LBound(response)), 12, lenr)
                 If rc = SCARD_S_SUCCESS Then
                     UIDText.Text = UIDText.Text & HexDump(response, lenr)
                     ' se guarda el cod de la ultima tarjeta leida

@@ -193,13 +193,12 @@ Partial Public Class Form1
         ' is captured and identified.
         tipo = "Fichaje"
 
-        Dim minombre As String
         Dim hexas As String
 
         hexas = NSDK.NSDK_GetHuella()
 
 
-        minombre = UserIdentify(hexas)
+        UserIdentify(hexas)
 
     End Sub
 
@@ -285,13 +284,12 @@ Partial Public Class Form1
         textcompro.Text = ""
         tipo = "Incidencia"
 
-        Dim minombre As String
 
         Dim hexas As String
 
         hexas = NSDK.NSDK_GetHuella()
 
-        minombre = UserIdentify(hexas)
+        UserIdentify(hexas)
 
     End Sub
     Private Sub ListadoDeFichaesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
@@ -365,7 +363,6 @@ Partial Public Class Form1
             Exit Sub
         End Try
 
-        Dim a As Integer
         While dr.Read()
 
 

@@ -620,12 +620,6 @@ Partial Public Class Form1
 
         ToolStripStatusLabel1.Text = "Cargando Huellas"
         ultid()
-        Dim liRtn As Integer
-        Dim lngRtn As Long
-
-        Dim lngRecCount As Long
-
-        Dim liTempUserID As Integer
 
         Dim rutaydocname As String = ""
 

@@ -44,8 +44,7 @@ Partial Public Class Form1
     Private Function HandleError(ByVal rc As Integer) As String
         Dim MessageText As String = "Unknown Error"
 
-        ' For an Integer, Nothing is 0, so this is the test for a zero code.
-        If rc = Nothing Then
+        If rc = SCARD_S_SUCCESS Then
             MessageText = "No Error"
         End If
 

@@ -10,9 +10,6 @@ Partial Public Class Form1
     ''' active users.
     ''' </summary>
     Sub creartablatempfichajesemparaejados()
-        Dim segundos As Integer
-        Dim horas As Integer
-        Dim minutos As Integer
         horas_tiempo = 0
         minutos_tiempo = 0
         segundos_tiempo = 0

@@ -31,7 +31,6 @@ Partial Public Class Form1
         Dim hora_sig, minuto_sig, segundo_sig, hora_sig2 As String
         Dim dias As Integer
         Dim miComando2_3 As MySqlCommand
-        Dim tempo As String
         Dim fichajes_entrada_hora, fichajes_salida_hora, fichajes_salida_fecha_hora, tiempo, fichajes_entrada_hora_sumar_tiempo, fichajes_entrada_tiempo_mas_salida As Date
 
         If DBCon IsNot Nothing Then DBCon.Close()
@@ -207,7 +206,7 @@ Partial Public Class Form1
                             Me.minutos_tiempo = 0
                             Me.segundos_tiempo = 0
 
-                            tempo = sTiempo(fichajes_entrada_hora, fichajes_salida_fecha_hora)
+                            sTiempo(fichajes_entrada_hora, fichajes_salida_fecha_hora)
                             Dim dia As Date
 
                             Try

@@ -574,8 +574,7 @@ Partial Public Class Form1
 
         huella = NSDK.NSDK_GetHuella
 
-        Dim wer As String
-        wer = UserIdentify(huella)
+        UserIdentify(huella)
 
 
     End Sub
@@ -602,8 +601,7 @@ Partial Public Class Form1
         Dim huella As String = ""
         huella = NSDK.NSDK_GetHuella
 
-        Dim wer As String
-        wer = UserIdentify(huella)
+        UserIdentify(huella)
     End Sub
 
     Private Sub MarcarIncidenciaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarcarIncidenciaToolStripMenuItem.Click

@@ -37,9 +37,6 @@ Partial Public Class Form1
         ToolStripStatusLabel1.Text = "Cargando Huellas"
         ultid()
 
-        Dim ua, ub As Integer
-        Dim uc As Long
-        Dim ud, ue As Integer
         Dim a As String = ""
         ' iniciando_huella is True only while the MySQL-to-file rebuild runs.
         iniciando_huella = True
@@ -171,8 +168,7 @@ Partial Public Class Form1
 
     Private Sub Button2_Click(sender As Object, e As EventArgs)
         textcompro.Text = ""
-        Dim pepe As String
-        pepe = UserIdentify(NSDK.NSDK_GetHuella())
+        UserIdentify(NSDK.NSDK_GetHuella())
     End Sub
     ''' <summary>
     ''' The fingerprint is matched against the loaded NBioBSP database. An empty result means no
@@ -370,7 +366,6 @@ Partial Public Class Form1
         End With
     End Sub
     Public Sub showgridmanual_incidencias()
-        Dim apa As Integer
         Dim sin As Integer = 1
         Dim cur As Integer
         Dim sFIR As String

@@ -76,8 +76,6 @@ Partial Public Class Form1
         Label1.Text = "User-Code"
         Label2.Text = "User Name"
 
-        Dim posi1 As Point
-
         ' altausuario and listusu show the same fields with the same captions, but the control
         ' names differ. The code label is Label1b here and Label1 on listusu. The active box is
         ' CheckBox1 here and Activo there. The image path label is Label1 here and Label16 there.
@@ -477,7 +475,6 @@ Partial Public Class Form1
         'Formulari Fichar Manteniment
 
 
-        Dim posi1 As Point
 
 
         'FICH MAN****************************************************************************************

@@ -527,8 +527,6 @@ Partial Public Class Form1
         Dim empleados = empleinci
 
         empleados.ListBox1.Items.Clear()
-        Dim longrow As String
-        longrow = "0,80"  '"NOMBRE"
         Dim titula As String
         Select Case idioma
             Case 0

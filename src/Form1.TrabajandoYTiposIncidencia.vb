@@ -26,13 +26,6 @@ Partial Public Class Form1
 
 
     Private Sub showgrid5()
-        Dim date1 As Date
-        Dim date2 As Date
-        Dim cln As Integer
-        Dim numdias As Integer
-        Dim fc2 As Date
-
-        Dim rm As Integer
 
         ' The Nothing check only skips Close; DBCon must already hold a connection or Open fails.
         ' Closing first keeps Open from failing on a connection left open.
@@ -52,7 +45,6 @@ Partial Public Class Form1
         cmd.Connection = DBCon
         Dim da As New MySqlDataAdapter(cmd)
         Dim ds As New DataSet()
-        Dim dr As Data.IDataReader
         Try
             da.Fill(ds)
             ise.DataGrid4.DataSource = ds.Tables(0).DefaultView
@@ -73,7 +65,7 @@ Partial Public Class Form1
         cmd1.CommandText = ("SELECT * FROM temporal")
         cmd1.CommandType = CommandType.Text
         Try
-            dr = cmd1.ExecuteReader()
+            cmd1.ExecuteReader()
         Catch
             ListBox1.Items.Add("Error " + Err.Description)
             DBCon.Close()
@@ -81,7 +73,6 @@ Partial Public Class Form1
         End Try
 
 
-        cln = ise.DataGrid4.RowCount  ' filas que hay en el grid en horas
         DBCon.Close()
         ' Clearing ise drops only this local reference; the default form instance stays alive.
         ise = Nothing
@@ -96,9 +87,6 @@ Partial Public Class Form1
     End Sub
 
     Sub empleadostrabajando()
-        Dim reportes As Integer
-        Dim cas As Integer
-
         Dim dr As Data.IDataReader
         Dim ise As empleact = empleact
 

@@ -158,7 +158,6 @@ Partial Public Class configuracion
         Dim LineFeed As String
         Dim CR As String
         Dim DC1 As String
-        Dim bucle As Integer
 
         STX = Chr(2)
         LineFeed = Chr(10)
@@ -229,10 +228,9 @@ Partial Public Class configuracion
 
     Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim fichero As System.IO.StreamWriter
-        Dim archivo As System.IO.File
         Dim Filename As String
         Filename = "c:\infodcpr2\log.txt"
-        fichero = archivo.AppendText(Filename)
+        fichero = System.IO.File.AppendText(Filename)
         fichero.WriteLine(Now.ToString & " Error en sacar empleados automaticamente:")
         fichero.Flush()
         fichero.Close()

@@ -161,14 +161,10 @@ Public Class listfich_Auto
         Dim leftMargin As Single = e.MarginBounds.Left
         Dim linesPerPage As Single = 0
         Dim yPosdeta As Single = 0
-        Dim letra As Single
         Dim y As Integer
         Dim count As Integer = 0
         Dim ft As Integer
         Dim ct As Integer
-        Dim Frase2, Frase1 As String
-        Dim lineas, Lineas2() As String
-        Dim nombresec As String
         Dim ct2 As Integer = 0
 
         Dim espacioE As Single = 0
@@ -361,7 +357,7 @@ Public Class listfich_Auto
         Dim letrasdeptoC, letrasseccionC As String
 
 
-        Dim i, longitud, Laux, longitudS, LauxS, conta, contas, caracteres, caracteresS As Integer
+        Dim i, longitud, Laux, conta, caracteres As Integer
         Dim le, leS As String
         'en el combo llenado hay espacio delante, los recortamos primero
 
