@@ -760,7 +760,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         ' Renewal is offered only when the registrado setting is exactly "1". Any other value,
         ' including empty, shows the free-licence message.
         If My.MySettings.Default.registrado <> "1" Then
@@ -917,7 +917,7 @@ Partial Public Class Form1
     Private Sub f_hasta_Asis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles f_hasta_Asis.Click
     End Sub
 
-    Private Sub Label18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ayu.Click
+    Private Sub ayu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ayu.Click
 
     End Sub
 

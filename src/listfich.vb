@@ -9,11 +9,11 @@ Partial Public Class listfich
 
     End Sub
 
-    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados1.Click
+    Private Sub fechalistados1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados1.Click
         MC1.Visible = True
     End Sub
 
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles fechalistados1.KeyPress
+    Private Sub fechalistados1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles fechalistados1.KeyPress
         ' Typing is blocked so the date can only come from the calendar.
         e.KeyChar = ChrW(0)
     End Sub
@@ -22,7 +22,7 @@ Partial Public Class listfich
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fechalistados1.TextChanged
+    Private Sub fechalistados1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fechalistados1.TextChanged
 
     End Sub
 
@@ -56,7 +56,7 @@ Partial Public Class listfich
         e.KeyChar = ChrW(0)
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fechalistados2.TextChanged
+    Private Sub fechalistados2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fechalistados2.TextChanged
 
     End Sub
 

@@ -17,11 +17,11 @@ Public Class listfich_Auto
     Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.Click
 
     End Sub
-    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados1.Click
+    Private Sub fechalistados1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados1.Click
         MC1.Visible = True
     End Sub
 
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles fechalistados1.KeyPress
+    Private Sub fechalistados1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles fechalistados1.KeyPress
         e.KeyChar = ""
     End Sub
 
@@ -29,7 +29,7 @@ Public Class listfich_Auto
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados1.TextChanged
+    Private Sub fechalistados1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados1.TextChanged
 
     End Sub
 
@@ -68,7 +68,7 @@ Public Class listfich_Auto
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados2.TextChanged
+    Private Sub fechalistados2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fechalistados2.TextChanged
 
     End Sub
 

@@ -209,12 +209,12 @@ Public Class secciones
         Form1.DBCon.Close()
     End Sub
 
-    Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles depsecn.KeyPress
+    Private Sub depsecn_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles depsecn.KeyPress
         '~~~~~~~~~~~~~~~~~~~Bloqueo teclara en combo y cuadro de texto del departamento que voy a modificar~~~~~~~~~~~~
         e.KeyChar = ""
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles depsecn.SelectedIndexChanged
+    Private Sub depsecn_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles depsecn.SelectedIndexChanged
 
     End Sub
 
