@@ -446,7 +446,7 @@ Partial Public Class Form1
         salir()
 
     End Sub
-#Region "Estapao3"
+#Region "CONEXION EXTERNA"
     Private Sub Conexion_externa()
         If My.Settings.noenviarnada = "1" Then
 

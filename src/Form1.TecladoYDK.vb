@@ -5,7 +5,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "q key"
+#Region "CTRL+O"
     Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim ruta As String = ""
         ' Exact match: Ctrl+Shift+O does not open the window.
