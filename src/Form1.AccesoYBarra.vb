@@ -555,14 +555,14 @@ Partial Public Class Form1
 
   
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        Dim monster As String
+        Dim marcar_sin_huella As String
         If usuarios.CheckBox1.Checked Then
-            monster = "1"
+            marcar_sin_huella = "1"
         Else
-            monster = "0"
+            marcar_sin_huella = "0"
         End If
 
-        showgrid(monster)
+        showgrid(marcar_sin_huella)
         Dim point As System.Drawing.Point
         point = New Point(Me.Location.X + 209, Me.Location.Y + 25)
 

@@ -183,18 +183,16 @@ Partial Public Class Form1
     ''' The department, section and schedule are saved as the ids shown in the item text.
     ''' </summary>
     Public Sub Guardaralta(ByVal ID As Integer, ByVal nombre As String)
-        Dim aliptac As String
+        Dim activo As String
         Dim updateOK As String
-        Dim tecladoact As String
 
         With altausuario
             If (.CheckBox1.Checked) Then
-                ' aliptac is a String, so activo is stored as "1" or "0".
-                aliptac = 1
+                ' activo is a String, so it is stored as "1" or "0".
+                activo = 1
             Else
-                aliptac = 0
+                activo = 0
             End If
-            tecladoact = .Label15.Text
         End With
 
         If (Not DBCon Is Nothing) Then
@@ -228,7 +226,7 @@ Partial Public Class Form1
             SQL1.Parameters.AddWithValue("?departamento", Split(CStr(.departamentoALTA.SelectedItem), " ")(0))
             SQL1.Parameters.AddWithValue("?seccion", Split(CStr(.seccionalta.SelectedItem), " ")(0))
             SQL1.Parameters.AddWithValue("?horario", CStr(.horarioALTA.SelectedItem))
-            SQL1.Parameters.AddWithValue("?activo", aliptac)
+            SQL1.Parameters.AddWithValue("?activo", activo)
             SQL1.Parameters.AddWithValue("?userfir", .HUELLA_FIR & "")
         End With
 

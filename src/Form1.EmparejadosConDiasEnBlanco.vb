@@ -455,14 +455,14 @@ Partial Public Class Form1
             resta_String = "0"
             Dim resta As Date = Nothing
             fichemp.n_hora.Text = Replace(fichemp.n_hora.Text, " ", "")
-            Dim lonno As Integer = Len(fichemp.n_hora.Text)
+            Dim longitud_n_hora As Integer = Len(fichemp.n_hora.Text)
             ' n_hora holds the contracted total, read by its length once spaces are removed. At 8
             ' characters it is "HH:MM:SS", with minutes at position 4 and seconds at position 7.
             ' At 9 and 10 characters the hour part has three or four digits, and the other fields
             ' shift right by one or two. extra_dia receives the hour field, extra_hora the minutes
             ' and extra_minutos the seconds. Any other length parses nothing, and the three keep
             ' their earlier values, which are zero on the first pass.
-            If lonno = 8 Then
+            If longitud_n_hora = 8 Then
                 extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 2))
                 ' For two-digit hours, whole days move into resta_dia and extra_dia keeps the
                 ' remaining hours. Example: "40:30:00" gives resta_dia 1 and extra_dia 16, so
@@ -494,7 +494,7 @@ Partial Public Class Form1
 
                 extra_hora = Int(Mid(fichemp.n_hora.Text, 4, 2))
                 extra_minutos = Int(Mid(fichemp.n_hora.Text, 7, 2))
-            ElseIf lonno = 9 Then
+            ElseIf longitud_n_hora = 9 Then
                 extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 3))
                 Select Case extra_dia
                     Case extra_dia < 24
@@ -523,7 +523,7 @@ Partial Public Class Form1
                 End Select
                 extra_hora = Int(Mid(fichemp.n_hora.Text, 5, 2))
                 extra_minutos = Int(Mid(fichemp.n_hora.Text, 8, 2))
-            ElseIf lonno = 10 Then
+            ElseIf longitud_n_hora = 10 Then
                 extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 4))
                 Select Case extra_dia
                     Case extra_dia < 24
@@ -824,8 +824,8 @@ Partial Public Class Form1
                 resta_String = "0"
                 Dim resta As Date = Nothing
                 fichemp.n_hora.Text = Replace(fichemp.n_hora.Text, " ", "")
-                Dim lonno As Integer = Len(fichemp.n_hora.Text)
-                If lonno = 8 Then
+                Dim longitud_n_hora As Integer = Len(fichemp.n_hora.Text)
+                If longitud_n_hora = 8 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 2))
                     If extra_dia < 24 Then
                         resta_dia = 0
@@ -854,7 +854,7 @@ Partial Public Class Form1
 
                     extra_hora = Int(Mid(fichemp.n_hora.Text, 4, 2))
                     extra_minutos = Int(Mid(fichemp.n_hora.Text, 7, 2))
-                ElseIf lonno = 9 Then
+                ElseIf longitud_n_hora = 9 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 3))
                     Select Case extra_dia
                         Case extra_dia < 24
@@ -883,7 +883,7 @@ Partial Public Class Form1
                     End Select
                     extra_hora = Int(Mid(fichemp.n_hora.Text, 5, 2))
                     extra_minutos = Int(Mid(fichemp.n_hora.Text, 8, 2))
-                ElseIf lonno = 10 Then
+                ElseIf longitud_n_hora = 10 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 4))
                     Select Case extra_dia
                         Case extra_dia < 24
@@ -1175,8 +1175,8 @@ Partial Public Class Form1
                 resta_String = "0"
                 Dim resta As Date = Nothing
                 fichemp.n_hora.Text = Replace(fichemp.n_hora.Text, " ", "")
-                Dim lonno As Integer = Len(fichemp.n_hora.Text)
-                If lonno = 8 Then
+                Dim longitud_n_hora As Integer = Len(fichemp.n_hora.Text)
+                If longitud_n_hora = 8 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 2))
                     If extra_dia < 24 Then
                         resta_dia = 0
@@ -1205,7 +1205,7 @@ Partial Public Class Form1
 
                     extra_hora = Int(Mid(fichemp.n_hora.Text, 4, 2))
                     extra_minutos = Int(Mid(fichemp.n_hora.Text, 7, 2))
-                ElseIf lonno = 9 Then
+                ElseIf longitud_n_hora = 9 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 3))
                     Select Case extra_dia
                         Case extra_dia < 24
@@ -1234,7 +1234,7 @@ Partial Public Class Form1
                     End Select
                     extra_hora = Int(Mid(fichemp.n_hora.Text, 5, 2))
                     extra_minutos = Int(Mid(fichemp.n_hora.Text, 8, 2))
-                ElseIf lonno = 10 Then
+                ElseIf longitud_n_hora = 10 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 4))
                     Select Case extra_dia
                         Case extra_dia < 24
@@ -1515,8 +1515,8 @@ Partial Public Class Form1
                 resta_String = "0"
                 Dim resta As Date = Nothing
                 fichemp.n_hora.Text = Replace(fichemp.n_hora.Text, " ", "")
-                Dim lonno As Integer = Len(fichemp.n_hora.Text)
-                If lonno = 8 Then
+                Dim longitud_n_hora As Integer = Len(fichemp.n_hora.Text)
+                If longitud_n_hora = 8 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 2))
                     If extra_dia < 24 Then
                         resta_dia = 0
@@ -1545,7 +1545,7 @@ Partial Public Class Form1
 
                     extra_hora = Int(Mid(fichemp.n_hora.Text, 4, 2))
                     extra_minutos = Int(Mid(fichemp.n_hora.Text, 7, 2))
-                ElseIf lonno = 9 Then
+                ElseIf longitud_n_hora = 9 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 3))
                     Select Case extra_dia
                         Case extra_dia < 24
@@ -1574,7 +1574,7 @@ Partial Public Class Form1
                     End Select
                     extra_hora = Int(Mid(fichemp.n_hora.Text, 5, 2))
                     extra_minutos = Int(Mid(fichemp.n_hora.Text, 8, 2))
-                ElseIf lonno = 10 Then
+                ElseIf longitud_n_hora = 10 Then
                     extra_dia = Int(Mid(fichemp.n_hora.Text, 1, 4))
                     Select Case extra_dia
                         Case extra_dia < 24

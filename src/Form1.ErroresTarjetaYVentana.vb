@@ -566,18 +566,18 @@ Partial Public Class Form1
         idioma = 0
         Try
             'SI NO EXISTE EL ARCHIVO LO CREA
-            Dim scaef As FileStream
-            Dim outScaef As StreamWriter
-            Dim pasaporte_f As String
+            Dim filestream As FileStream
+            Dim streamWriter As StreamWriter
+            Dim ruta As String
 
-            pasaporte_f = "c:\infoDCPR2\idiomadcpr.dp"
+            ruta = "c:\infoDCPR2\idiomadcpr.dp"
 
             ' OpenOrCreate does not truncate, so the file must keep holding a single digit. A
             ' shorter write over longer content would leave the old tail in place.
-            scaef = File.Open(pasaporte_f, FileMode.OpenOrCreate, FileAccess.Write)
-            outScaef = New StreamWriter(scaef)
-            outScaef.Write(idioma)
-            outScaef.Close()
+            filestream = File.Open(ruta, FileMode.OpenOrCreate, FileAccess.Write)
+            streamWriter = New StreamWriter(filestream)
+            streamWriter.Write(idioma)
+            streamWriter.Close()
         Catch
         End Try
         ' A failed write is ignored, for example when the folder does not exist. The language
@@ -592,16 +592,16 @@ Partial Public Class Form1
         idioma = 1
         Try
             'SI NO EXISTE EL ARCHIVO LO CREA
-            Dim scaef As FileStream
-            Dim outScaef As StreamWriter
-            Dim pasaporte_f As String
+            Dim filestream As FileStream
+            Dim streamWriter As StreamWriter
+            Dim ruta As String
 
-            pasaporte_f = "c:\infoDCPR2\idiomadcpr.dp"
+            ruta = "c:\infoDCPR2\idiomadcpr.dp"
 
-            scaef = File.Open(pasaporte_f, FileMode.OpenOrCreate, FileAccess.Write)
-            outScaef = New StreamWriter(scaef)
-            outScaef.Write(idioma)
-            outScaef.Close()
+            filestream = File.Open(ruta, FileMode.OpenOrCreate, FileAccess.Write)
+            streamWriter = New StreamWriter(filestream)
+            streamWriter.Write(idioma)
+            streamWriter.Close()
         Catch
         End Try
         idioma1()
@@ -615,16 +615,16 @@ Partial Public Class Form1
         idioma = 2
         Try
             'SI NO EXISTE EL ARCHIVO LO CREA
-            Dim scaef As FileStream
-            Dim outScaef As StreamWriter
-            Dim pasaporte_f As String
+            Dim filestream As FileStream
+            Dim streamWriter As StreamWriter
+            Dim ruta As String
 
-            pasaporte_f = "c:\infoDCPR2\idiomadcpr.dp"
+            ruta = "c:\infoDCPR2\idiomadcpr.dp"
 
-            scaef = File.Open(pasaporte_f, FileMode.OpenOrCreate, FileAccess.Write)
-            outScaef = New StreamWriter(scaef)
-            outScaef.Write(idioma)
-            outScaef.Close()
+            filestream = File.Open(ruta, FileMode.OpenOrCreate, FileAccess.Write)
+            streamWriter = New StreamWriter(filestream)
+            streamWriter.Write(idioma)
+            streamWriter.Close()
         Catch
         End Try
         idioma2()
@@ -638,16 +638,16 @@ Partial Public Class Form1
         idioma = 3
         Try
             'SI NO EXISTE EL ARCHIVO LO CREA
-            Dim scaef As FileStream
-            Dim outScaef As StreamWriter
-            Dim pasaporte_f As String
+            Dim filestream As FileStream
+            Dim streamWriter As StreamWriter
+            Dim ruta As String
 
-            pasaporte_f = "c:\infoDCPR2\idiomadcpr.dp"
+            ruta = "c:\infoDCPR2\idiomadcpr.dp"
 
-            scaef = File.Open(pasaporte_f, FileMode.OpenOrCreate, FileAccess.Write)
-            outScaef = New StreamWriter(scaef)
-            outScaef.Write(idioma)
-            outScaef.Close()
+            filestream = File.Open(ruta, FileMode.OpenOrCreate, FileAccess.Write)
+            streamWriter = New StreamWriter(filestream)
+            streamWriter.Write(idioma)
+            streamWriter.Close()
         Catch
         End Try
         idioma3()

@@ -546,7 +546,7 @@ Partial Public Class Form1
             DBCon.Open()
             Dim comando As New MySqlCommand
             comando.Connection = DBCon
-            Dim emitei As String
+            Dim hora_final As String
             comando.CommandText = "SELECT * FROM incidencias"
             comando.CommandType = CommandType.Text
 
@@ -561,18 +561,18 @@ Partial Public Class Form1
                 Exit Sub
             End Try
             While mr4.Read
-                emitei = ""
+                hora_final = ""
                 ' DoEvents keeps the form responsive while every incidencias row is scanned.
                 Application.DoEvents()
 
                 Try
-                    ' emitei stays "" when Hora_final is NULL or empty, so the branch below only
+                    ' hora_final stays "" when Hora_final is NULL or empty, so the branch below only
                     ' runs for open incidents.
-                    emitei = (mr4("Hora_final"))
+                    hora_final = (mr4("Hora_final"))
                 Catch
 
                 End Try
-                If emitei <> "" Then
+                If hora_final <> "" Then
 
                 Else
 

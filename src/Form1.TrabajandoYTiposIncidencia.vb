@@ -35,7 +35,7 @@ Partial Public Class Form1
         DBCon.Open()
         ' This is the form's default instance, so the grid filled here is the one on the shown
         ' form.
-        Dim ise As fichemp = fichemp
+        Dim listado As fichemp = fichemp
         'Code to fill the grid
         Dim cmd As MySqlCommand
         cmd = New MySqlCommand()
@@ -47,7 +47,7 @@ Partial Public Class Form1
         Dim ds As New DataSet()
         Try
             da.Fill(ds)
-            ise.DataGrid4.DataSource = ds.Tables(0).DefaultView
+            listado.DataGrid4.DataSource = ds.Tables(0).DefaultView
         Catch
             ListBox1.Items.Add("Error " + Err.Description)
         End Try
@@ -74,8 +74,8 @@ Partial Public Class Form1
 
 
         DBCon.Close()
-        ' Clearing ise drops only this local reference; the default form instance stays alive.
-        ise = Nothing
+        ' Clearing listado drops only this local reference; the default form instance stays alive.
+        listado = Nothing
     End Sub
 
     Private Sub CrearBaseDeDatosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -88,7 +88,7 @@ Partial Public Class Form1
 
     Sub empleadostrabajando()
         Dim dr As Data.IDataReader
-        Dim ise As empleact = empleact
+        Dim empleados As empleact = empleact
 
         If Not DBCon Is Nothing Then
             DBCon.Close()
@@ -96,8 +96,8 @@ Partial Public Class Form1
         DBCon.Open()
 
         ' The lists are cleared first so that repeated calls don't add the same employees again.
-        ise.ListBox1.Items.Clear()
-        ise.ListBox2.Items.Clear()
+        empleados.ListBox1.Items.Clear()
+        empleados.ListBox2.Items.Clear()
         Dim command1 As MySqlCommand
         'OPCION 2
         command1 = New MySqlCommand()
@@ -117,18 +117,18 @@ Partial Public Class Form1
             ' "d", including other letters, goes to ListBox2.
             Estado = dr("df")
             If Estado = "d" Then
-                ise.ListBox1.Items.Add(dr("nombre") & " " & dr("apellidos"))
+                empleados.ListBox1.Items.Add(dr("nombre") & " " & dr("apellidos"))
             Else
-                ise.ListBox2.Items.Add(dr("nombre") & " " & dr("apellidos"))
+                empleados.ListBox2.Items.Add(dr("nombre") & " " & dr("apellidos"))
             End If
         End While
         dr.Close()
         dr = Nothing
         DBCon.Close()
         ' The counts are taken from the lists, so they always match the names shown.
-        ise.emplet.Text = (ise.ListBox1.Items.Count)
-        ise.emplea.Text = (ise.ListBox2.Items.Count)
-        ise = Nothing
+        empleados.emplet.Text = (empleados.ListBox1.Items.Count)
+        empleados.emplea.Text = (empleados.ListBox2.Items.Count)
+        empleados = Nothing
     End Sub
 
     Private Sub FichajesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -142,7 +142,7 @@ Partial Public Class Form1
     Private Sub SHOWDATAinci() ' TIPOS DE INCIDENCIAS
         Dim dr As Data.IDataReader
 
-        Dim ise As tipoinici = tipoinici
+        Dim tipos As tipoinici = tipoinici
 
         If Not DBCon Is Nothing Then
             DBCon.Close()
@@ -170,30 +170,30 @@ Partial Public Class Form1
             ' keeps its previous text.
             Select Case dr("id")
                 Case 1
-                    ise.t1.Text = dr("descripcion")
+                    tipos.t1.Text = dr("descripcion")
                 Case 2
-                    ise.t2.Text = dr("descripcion")
+                    tipos.t2.Text = dr("descripcion")
                 Case 3
-                    ise.t3.Text = dr("descripcion")
+                    tipos.t3.Text = dr("descripcion")
                 Case 4
-                    ise.t4.Text = dr("descripcion")
+                    tipos.t4.Text = dr("descripcion")
                 Case 5
-                    ise.t5.Text = dr("descripcion")
+                    tipos.t5.Text = dr("descripcion")
                 Case 6
-                    ise.t6.Text = dr("descripcion")
+                    tipos.t6.Text = dr("descripcion")
                 Case 7
-                    ise.t7.Text = dr("descripcion")
+                    tipos.t7.Text = dr("descripcion")
                 Case 8
-                    ise.t8.Text = dr("descripcion")
+                    tipos.t8.Text = dr("descripcion")
                 Case 9
-                    ise.t9.Text = dr("descripcion")
+                    tipos.t9.Text = dr("descripcion")
 
             End Select
         End While
         dr.Close()
         dr = Nothing
         DBCon.Close()
-        ise = Nothing
+        tipos = Nothing
     End Sub
     Sub actualizarinci() ' TIPOS DE INCIDENCIAS
         If Not DBCon Is Nothing Then
@@ -201,12 +201,12 @@ Partial Public Class Form1
         End If
         DBCon.Open()
         Dim cmd As MySqlCommand
-        Dim ise As tipoinici = tipoinici
+        Dim tipos As tipoinici = tipoinici
         ' Each update uses a new command, so @descripcion is never added twice to the same
         ' parameter list.
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '1'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t1.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t1.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         ' The nine updates run without a transaction, so an exception part-way leaves the earlier
@@ -214,54 +214,54 @@ Partial Public Class Form1
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '2'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t2.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t2.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '3'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t3.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t3.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '4'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t4.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t4.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '5'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t5.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t5.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '6'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t6.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t6.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '7'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t7.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t7.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '8'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t8.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t8.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         cmd = New MySqlCommand()
         cmd.CommandText = ("update Tipos_Incidencia set descripcion= @descripcion Where ID = '9'")
-        cmd.Parameters.AddWithValue("@descripcion", ise.t9.Text)
+        cmd.Parameters.AddWithValue("@descripcion", tipos.t9.Text)
         cmd.CommandType = CommandType.Text
         cmd.Connection = DBCon
         cmd.ExecuteNonQuery()
         DBCon.Close()
-        ise = Nothing
+        tipos = Nothing
     End Sub
 
     Private Sub ListadoDeIncidenciasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -11,14 +11,14 @@ Public Class usuarios
         Dim opcion As String = "1"
         If RadioButton2.Checked Then opcion = "2"
         If RadioButton3.Checked Then opcion = "3"
-        Dim t As String = "0"
-        If CheckBox1.Checked Then t = "1"
+        Dim marcar_sin_huella As String = "0"
+        If CheckBox1.Checked Then marcar_sin_huella = "1"
         Dim activos As String = "0"
         If CheckBox3.Checked Then activos = "1"
         If CheckBox2.Checked Then
-            Form1.showgrid_que_usuarios_todo(TextBox1.Text, opcion, t, activos)
+            Form1.showgrid_que_usuarios_todo(TextBox1.Text, opcion, marcar_sin_huella, activos)
         Else
-            Form1.showgrid_que_usuarios(TextBox1.Text, opcion, t, activos)
+            Form1.showgrid_que_usuarios(TextBox1.Text, opcion, marcar_sin_huella, activos)
         End If
     End Sub
 
