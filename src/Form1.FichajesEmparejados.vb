@@ -72,9 +72,7 @@ Partial Public Class Form1
             j = j + 1
         End While
 
-        Dim fecha6 As Date
-        fecha6 = Now
-        fecha = Format(fecha6.Date, "yyyy/MM/dd")
+        fecha = Format(Now.Date, "yyyy/MM/dd")
 
         Dim creara_tablatemp As String
         creara_tablatemp = "temporal"

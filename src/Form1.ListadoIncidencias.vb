@@ -21,7 +21,6 @@ Partial Public Class Form1
         Dim hora_inicio As Date
         Dim hora_final As Date
         Dim thtotal As Date
-        Dim hhh As Date
 
         Dim posic As Integer
         Dim comprobaempls As String
@@ -219,8 +218,7 @@ Partial Public Class Form1
                 fecha = mr2("fecha")
                 nombre_incidencia = mr2("nombre_incidencia")
                 ' Current time is the default end time, overwritten when Hora_final is present.
-                hhh = Now
-                hora_final = hhh.ToShortTimeString
+                hora_final = Now.ToShortTimeString
                 hora_inicio = mr2("hora_inicio")
 
                 Try
@@ -356,8 +354,7 @@ Partial Public Class Form1
                     incidencia = mr3("incidencia")
                     fecha = mr3("fecha")
                     nombre_incidencia = mr3("nombre_incidencia")
-                    hhh = Now
-                    hora_final = hhh.ToShortTimeString
+                    hora_final = Now.ToShortTimeString
                     hora_inicio = mr3("hora_inicio")
 
                     Try

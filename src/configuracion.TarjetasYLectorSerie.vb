@@ -157,17 +157,17 @@ Partial Public Class configuracion
         Dim STX As String
         Dim LineFeed As String
         Dim CR As String
-        Dim DC1 As String
+        Dim ESC As String
 
         STX = Chr(2)
         LineFeed = Chr(10)
         CR = Chr(13)
-        DC1 = Chr(27)
+        ESC = Chr(27)
 
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, STX, "")
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, LineFeed, "")
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, CR, "")
-        temp_ddd_rec_1 = Replace(temp_ddd_rec_1, DC1, "")
+        temp_ddd_rec_1 = Replace(temp_ddd_rec_1, ESC, "")
         temp_ddd_rec_1 = Replace(temp_ddd_rec_1, " ", "")
         If Len(temp_ddd_rec_1) >= Val(My.Settings.tam_tarj) Then
             ddd_recib_1 = temp_ddd_rec_1
