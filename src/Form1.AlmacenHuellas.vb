@@ -55,13 +55,13 @@ Partial Public Class Form1
         End If
         DBCon.Open()
         Dim cmd As New MySqlCommand
-        Dim readerum As MySqlDataReader
+        Dim reader As MySqlDataReader
         cmd.Connection = DBCon
         cmd.CommandText = "SELECT * FROM USUARIOS where id = @id;"
         cmd.Parameters.AddWithValue("@id", idu)
         cmd.CommandType = CommandType.Text
         Try
-            readerum = cmd.ExecuteReader
+            reader = cmd.ExecuteReader
 
         Catch
             MsgBox("Error")
@@ -69,19 +69,19 @@ Partial Public Class Form1
             Exit Sub
 
         End Try
-        While readerum.Read
-            Dim locu As Object = readerum.Item("DF")
+        While reader.Read
+            Dim DF As Object = reader.Item("DF")
 
             ' DF "f" shows Fuera and "d" shows Dentro. Any other value leaves the label unchanged.
-            If locu = "f" Then
+            If DF = "f" Then
                 fich_man.estadoact.Text = "Fuera"
-            ElseIf locu = "d" Then
+            ElseIf DF = "d" Then
                 fich_man.estadoact.Text = "Dentro"
             End If
 
         End While
-        readerum.Close()
-        readerum = Nothing
+        reader.Close()
+        reader = Nothing
 
         DBCon.Close()
     End Sub
